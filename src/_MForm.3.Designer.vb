@@ -1,0 +1,53 @@
+Partial Class _MForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 元に戻すボタン3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents やり直しボタン3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 最新の情報に更新ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripStatusLabel1 As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 見積り書レイアウトToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘルプToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 消ToolStripButton2 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator19 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ふせん検索ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator21 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 階層表示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator20 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents CMS編集 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 元に戻すボタン1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents やり直しボタン1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 貼り付けToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents アプリの動作設定保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents アプリ設定の読込ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator24 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents セルの書式設定ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMS属性 As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 空白ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 明細ToolStripMenuItem2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 文字ToolStripMenuItem3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator31 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 親行ToolStripMenuItem4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 代価行ToolStripMenuItem5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 値引き行ToolStripMenuItem6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator33 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 合計ToolStripMenuItem7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 中計ToolStripMenuItem8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 小計ToolStripMenuItem9 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 小小計ToolStripMenuItem10 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents CMSふせん As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Fメモ0 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator35 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Fメモ1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Fメモ2 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Fメモ3 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Fメモ4 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Fメモ5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Fメモ6 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Fメモ7 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Fメモ8 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator25 As System.Windows.Forms.ToolStripSeparator
+End Class

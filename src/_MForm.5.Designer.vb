@@ -1,0 +1,53 @@
+Partial Class _MForm
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 行グ解除BTN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TS左詳細 As System.Windows.Forms.ToolStrip
+    Friend WithEvents BTN上位 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 消TB頁数 As System.Windows.Forms.ToolStripTextBox
+    Friend WithEvents ToolStripButton4 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator11 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 属BTN空白行 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 属BTN通常行 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 属BTN調整行 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 属BTN文字行 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 属BTN行親 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 属BTN行代価 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 属BTN小計の行 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 消ToolStripButton3 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 消ToolStripButton6 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PDF出力ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents エクセル保存ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator22 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator38 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ふせんToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator27 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 消ToolStripButton1 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 行メニューToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator40 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ToolStripSeparator41 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 予算値の表示設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 見積値の上に表示するToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 見積り値の上に表示しないToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TMI書式取消 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 消TB予算値 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 帳票レイアウト設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 文字フォント罫線設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ヘッダーフッター設定ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 消ToolStripButton7 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents ボタン開く5履歴 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton8 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 消ToolStripButton9 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TMI別紙 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TMI別紙_通常 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TMI別紙_別紙 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator42 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents TMIひな形 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator44 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents クリアToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TMI別紙_出力しない As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 消TB予算欄 As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TMI結合 As System.Windows.Forms.ToolStripMenuItem
+End Class

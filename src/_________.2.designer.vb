@@ -1,0 +1,4 @@
+Partial Class _ノードタブクラス
+    Inherits System.Windows.Forms.TabControl
+
+End Class
