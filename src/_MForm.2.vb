@@ -212,8 +212,8 @@ Partial Public Class _MForm
 
     End Sub
     Sub 画面更新_ページ合計更新()
-        Dim ページ合計1 As Long = DGV.現在ノード._ノード合計_フル計算ではない(0, プラ親父)
-        Dim ページ合計2 As Long = DGV.現在ノード._ノード合計_フル計算ではない(1, プラ親父)
+        Dim ページ合計1 As Long = DGV.参現在ノード._ノード合計_フル計算ではない(0, プラ親父)
+        Dim ページ合計2 As Long = DGV.参現在ノード._ノード合計_フル計算ではない(1, プラ親父)
         'ノード合計計算
         Dim 表示文字1 As String = String.Format("{0:#,0}　", ページ合計1)
         Dim 表示文字2 As String = String.Format("{0:#,0}　", ページ合計2)

@@ -702,6 +702,7 @@ ByRef 引親父 As 親父クラス) As String
         単価備考数量以外 = 1
         書式のみ = 2
         シート保護しない = 3
+        選択ロック解除範囲を着色 = 4
     End Enum
 
     Public Enum 連動項目_タイトル行上下ノード
@@ -713,6 +714,10 @@ ByRef 引親父 As 親父クラス) As String
     ''' Two blocks of five columns share one order: unit, quantity, price, amount, remark. Block 1
     ''' is block 0 plus 5, so 数量1 = 数量0 + 5 = 10.
     ''' </summary>
+    Public Enum 表1
+        表_MM行属性列 = 1
+        表_MMふせん列 = 1
+    End Enum
     Public Enum 列種別
         ふせん = 0
         記号 = 1

@@ -96,12 +96,12 @@ Partial Public Class _表画面クラス
                 If 判定属性2 = 宣言.行属性.B空白行 Then
                 Else
                     Select Case 判定属性2
-                        Case 宣言.行属性.B名称行, 宣言.行属性.C使用
+                        Case 宣言.行属性.E通常行
                             Dim 判定文字列 As String
 
                             判定文字列 = 行要素._記号 & 行要素._名称 & 行要素._仕様
 
-                            ' A name or used row with empty symbol, name and spec counts as empty,
+                            ' A normal row with empty symbol, name and spec counts as empty,
                             ' so the search keeps going upward.
                             If 判定文字列.Length > 0 Then
 
@@ -241,9 +241,9 @@ Partial Public Class _表画面クラス
     End Sub
 
     ''' <summary>
-    ''' Default property. Read-only state is decided by the row element for the given column.
+    ''' Read-only state is decided by the row element for the given column.
     ''' </summary>
-    Default Public ReadOnly Property 読取専用(ByVal 仮列 As Integer, ByVal 仮行 As Integer) As Boolean
+    Public ReadOnly Property 読取専用(ByVal 仮列 As Integer, ByVal 仮行 As Integer) As Boolean
         Get
             Dim 考行要素 As 行要素クラス
             考行要素 = Me.参現在ノード.指定行要素_行指定(仮行)

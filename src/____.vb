@@ -454,7 +454,7 @@ Partial Public Class _表画面クラス
                         Dim 行くん As 行要素クラス = 指定行要素_行指定(行)
                         Dim 親代価子ARU行く As 宣言.行属性 = 行くん.パブ行属性
                         Select Case 親代価子ARU行く
-                            Case 宣言.行属性.親代価子明細あり用紙行, 宣言.行属性.親代価子明細あり請求行
+                            Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                                 If 行くん.子明細ID > 0 Then
                                     Return 行くん.子明細ID
                                 End If
@@ -511,7 +511,7 @@ Partial Public Class _表画面クラス
         Dim 行くん As 行要素クラス = 行要素_CurrentCell()
         Dim attr As 宣言.行属性 = 行属性_CurrentCell
         Select Case attr
-            Case 宣言.行属性.親代価子明細あり用紙行, 宣言.行属性.親代価子明細あり請求行
+            Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                 ' The child node is created on the first open of a parent row, before its open
                 ' state is toggled by ID.
                 If 行くん.子明細あります = False Then

@@ -317,6 +317,13 @@ Public Class 親父クラス
     ''' Linear search that returns Nothing when the ID is absent. The list builders below use the
     ''' result directly, so their IDs must exist.
     ''' </summary>
+    ''' <summary>
+    ''' True when the estimate holds a node with this ID.
+    ''' </summary>
+    Public Function 変更された(ByVal 引ノードID As Integer) As Boolean
+        Return Not IsNothing(指定ノード(引ノードID))
+    End Function
+
     Public Function 指定ノード(ByVal 引ノードID As Integer) As ノードクラス
         For Each ノード As ノードクラス In ノード実体リスト
             If ノード.ノードID = 引ノードID Then Return ノード
@@ -347,7 +354,7 @@ Public Class 親父クラス
             Dim 行属性 As 宣言.行属性 = 行要素.パブ行属性
 
             Select Case 行属性
-                Case 宣言.行属性.親行, 宣言.行属性.親行貼付
+                Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                     ' Rows in the copy still hold the old child IDs, which are looked up in 引リスト,
                     ' not in ノード実体リスト. The recursive call overwrites this row's 子明細ID with the new
                     ' child's ID. ID 0 is the root and is never a child, so only values above 0

@@ -212,7 +212,7 @@
     ''' </summary>
     ReadOnly Property 書式_縮小表示する_列指定(仮列 As Integer, 引親父 As 親父クラス) As Boolean
         Get
-            Dim 今列 As 列種別 = 引親父.get_列番号_から_列種別取得(仮列)
+            Dim 今列 As 列種別 = 引親父.列番号_から_列種別取得(仮列)
             If IsNothing(セル書式リストくん) Then Return False
             If IsNothing(セル書式リストくん.実体書式リスト) Then Return False
             If セル書式リストくん.実体書式リスト.Count = 0 Then Return False
@@ -225,7 +225,7 @@
 
     ReadOnly Property 書式あります_列指定(仮列 As Integer, 引親父 As 親父クラス) As Boolean
         Get
-            Dim 今列 As 列種別 = 引親父.get_列番号_から_列種別取得(仮列)
+            Dim 今列 As 列種別 = 引親父.列番号_から_列種別取得(仮列)
             If IsNothing(セル書式リストくん) Then Return False
             For Each 書式 As セル書式クラス In セル書式リストくん.実体書式リスト
                 If 今列 = 書式.列種 Then Return True
@@ -260,8 +260,8 @@
                 _記号 = 引親ノード._タイトル記号
                 _名称 = 引親ノード._タイトル名称
                 _仕様 = 引親ノード._タイトル仕様
-                _備考(0) = 引親ノード._タイトル備考(0)
-                _備考(1) = 引親ノード._タイトル備考(1)
+                _備考(0) = 引親ノード.タイトル備考(0)
+                _備考(1) = 引親ノード.タイトル備考(1)
 
                 Return True
 

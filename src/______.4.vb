@@ -369,7 +369,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         'この行の判定＝列移動と文字検索などで使用するときにいつでも利用できるようにする。
 
         Dim 行属性 As 行属性 = 行属性_CurrentCell
-        行要素 = Me.行要素_CurrentCell
+        Dim 行要素 As 行要素クラス = Me.行要素_CurrentCell
 
 
         If IsNothing(行属性) Then
@@ -788,7 +788,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
 
         Select Case r行.パブ行属性
             ' Only these two attributes count as parent rows that can be copied.
-            Case 行属性.A親行ではないMM行, 行属性.C親行
+            Case 行属性.H代価行, 行属性.G親行
 
             Case Else
 

@@ -7,11 +7,6 @@ Imports System.Windows.Forms
 Partial Public Class _表画面クラス
     Inherits System.Windows.Forms.DataGridView
 
-    Dim 参親父 As 親父クラス
-    Public 参現在ノード As ノードクラス
-
-    Dim プラ手動で変更中 As Boolean
-
     ''' <summary>
     ''' Mode 0 pastes cell by cell, mode 2 merges each pair of clipboard rows into one grid row, and
     ''' mode 4 maps groups of clipboard rows onto configured fields.
@@ -159,7 +154,7 @@ Partial Public Class _表画面クラス
             If 確認行index > Me.現在行要素リストcount - 1 Then Continue For
 
             Select Case Me.指定行要素_行指定(確認行index).パブ行属性
-                Case 宣言.行属性.J小計行, 宣言.行属性.M中計行, 宣言.行属性.L合計
+                Case 宣言.行属性.J小計, 宣言.行属性.K中計, 宣言.行属性.L合計
                     '合計行があったら警告
                     合計下使用済み = True
                     Exit For
@@ -463,7 +458,7 @@ Partial Public Class _表画面クラス
                 End Select
         End Select
 
-        If 仮行要素.get_読取専用(仮列, 参親父) = False Then
+        If 仮行要素.読取専用(仮列, 参親父) = False Then
 
             '校正マジックワードだけ注意
             Call 仮行要素.外部からの文字列セット(今文字, 仮列, 参親父)
@@ -758,7 +753,7 @@ Partial Public Class _表画面クラス
     End Sub
 
     ''' <summary>
-    ''' Only subtotal and middle total rows point to a child node. Other rows, and rows or nodes
+    ''' Only child-detail and price rows point to a child node. Other rows, and rows or nodes
     ''' that are not found, are skipped silently.
     ''' </summary>
     Public Sub 行コマンド_引子明細出力設定切替(ByVal 引子明細出力設定 As 宣言.子明細出力設定) 'Handles 子明細出力ＯＮＯＦＦ.Click
@@ -785,7 +780,7 @@ Partial Public Class _表画面クラス
             Dim 現在の行index As Integer = 行.Index
             Dim 現在の行 As 行要素クラス = Me.指定行要素_行指定(現在の行index)
             Select Case 現在の行.パブ行属性
-                Case 宣言.行属性.J小計行, 宣言.行属性.M中計行
+                Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                 Case Else
                     Continue For
             End Select
@@ -853,13 +848,13 @@ Partial Public Class _表画面クラス
 
         Dim C子明細行ある As Boolean = False
 
-        ' Cutting is refused when any selected row is a subtotal or middle total, because those
+        ' Cutting is refused when any selected row is a child-detail or price row, because those
         ' rows carry a child detail.
         For i As Integer = 行index_set.Count - 1 To 0 Step -1
             Dim 現在の行index As Integer = 行index_set.Item(i)
             Dim 現在の行属性 As 宣言.行属性 = Me.参現在ノード.行要素リスト(現在の行index).パブ行属性
             Select Case 現在の行属性
-                Case 宣言.行属性.M中計行, 宣言.行属性.J小計行
+                Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                     C子明細行ある = True
                     Continue For
             End Select

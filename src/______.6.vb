@@ -39,7 +39,7 @@ Partial Public Class _表画面クラス
         For n As Integer = list行idx.Count - 1 To 0 Step -1
             Dim d行idx As Integer = list行idx(n)
             Select Case 参現在ノード.行要素リスト(d行idx).パブ行属性
-                Case 宣言.行属性.F子明細行, 宣言.行属性.I子明細行
+                Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                     b子明細あり = True
             End Select
         Next
@@ -93,7 +93,7 @@ Partial Public Class _表画面クラス
         For n As Integer = list行idx_廃止.Count - 1 To 0 Step -1
             Dim d行idx As Integer = list行idx_廃止(n)
             Select Case 参現在ノード.行要素リスト(d行idx).パブ行属性
-                Case 宣言.行属性.F子明細行, 宣言.行属性.I子明細行
+                Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                     b子明細あり = True
             End Select
         Next

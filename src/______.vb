@@ -453,7 +453,7 @@ Public Class ノードクラス
     ''' Only sets 0 and 1 are cached; any other index is not stored and reads as 0. Values go into
     ''' Long fields, so fractions are not kept.
     ''' </summary>
-    Public Property _再計算後合計(ByVal 引0から3 As Integer, 引親父 As 親父クラス) As Decimal
+    Default Public Property _再計算後合計(ByVal 引0から3 As Integer, 引親父 As 親父クラス) As Decimal
         Get
             Select Case 引0から3
                 Case 0
@@ -2209,7 +2209,7 @@ Public Class ノードクラス
                     Return "消費税"
                 Case 宣言.行属性.G親行
                     Dim 別子 As String
-                    If 仮行要素._子明細出力設定(引親父) = -1 Then
+                    If 仮行要素(引親父) = 宣言.子明細出力設定.別紙明細 Then
                         別子 = "別子"
                     Else
                         別子 = "子"
@@ -2223,7 +2223,7 @@ Public Class ノードクラス
                     Return 別子 & 三角
                 Case 宣言.行属性.H代価行
                     Dim 別代 As String
-                    If 仮行要素._子明細出力設定(引親父) = -1 Then
+                    If 仮行要素(引親父) = 宣言.子明細出力設定.別紙明細 Then
                         別代 = "別代"
                     Else
                         別代 = "代価"
@@ -2266,7 +2266,7 @@ Public Class ノードクラス
                 Case 宣言.行属性.E通常行, 宣言.行属性.F値引行, 宣言.行属性.M消費税行
                     色 = System.Drawing.Color.Black
                 Case 宣言.行属性.G親行, 宣言.行属性.H代価行
-                    Select Case 仮行要素._子明細出力設定(引親父)
+                    Select Case 仮行要素(引親父)
                         Case 宣言.子明細出力設定.出力しない
                             色 = System.Drawing.Color.Cyan
                         Case 宣言.子明細出力設定.通常明細

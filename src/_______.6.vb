@@ -98,7 +98,7 @@ Partial Public Class _表画面クラス
                 Return False
             Else
                 Select Case 指定行要素_行指定(r親代価選択子明細ありの行).パブ行属性
-                    Case 宣言.行属性.P明細行, 宣言.行属性.Y予算行
+                    Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                         If 指定行要素_行指定(r親代価選択子明細ありの行).子明細ID > 0 Then
                             Return True
                         Else
@@ -144,7 +144,7 @@ Partial Public Class _表画面クラス
                 Return False
             Else
                 Select Case 指定行要素_行指定(r親代価選択子明細ありの行).パブ行属性
-                    Case 宣言.行属性.P明細行, 宣言.行属性.Y予算行
+                    Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                         Return True
                     Case Else
                         '今のとこ考えてない
@@ -389,7 +389,7 @@ Partial Public Class _表画面クラス
             Select Case r行要素.パブ行属性
                 ' Heading-like rows get name and spec (columns 11 and 12) centred along the
                 ' bottom.
-                Case 宣言.行属性.A表題, 宣言.行属性.J挿入行, 宣言.行属性.K空行, 宣言.行属性.S小計行, 宣言.行属性.N改計行
+                Case 宣言.行属性.I小小計, 宣言.行属性.J小計, 宣言.行属性.K中計, 宣言.行属性.L合計, 宣言.行属性.N改計行
 
                     With Me.Item(11, r行index)
                         .Style.Alignment = DataGridViewContentAlignment.BottomCenter

@@ -480,10 +480,10 @@ Public Class 検索フォームクラス
         Dim 記号 As String = 行._記号
         Dim 名称 As String = 行._名称
         Dim 仕様 As String = 行._仕様
-        Dim 単位1 As String = 行.get__単位(0)
-        Dim 備考1 As String = 行.get__備考(0)
-        Dim 単位2 As String = 行.get__単位(1)
-        Dim 備考2 As String = 行.get__備考(1)
+        Dim 単位1 As String = 行._単位(0)
+        Dim 備考1 As String = 行._備考(0)
+        Dim 単位2 As String = 行._単位(1)
+        Dim 備考2 As String = 行._備考(1)
 
         ' Empty fields are skipped. Only the first two unit and note slots (index 0 and 1) are
         ' searched and replaced.
@@ -508,25 +508,25 @@ Public Class 検索フォームクラス
         If 単位1 <> "" Then
             If 標準.判定_指定文字列を含む2018(単位1, ワード検索1) Then
                 単位1 = 単位1.Replace(ワード検索1, ワード置換)
-                行.set__単位(0, 単位1)
+                行._単位(0) = 単位1
             End If
         End If
         If 備考1 <> "" Then
             If 標準.判定_指定文字列を含む2018(備考1, ワード検索1) Then
                 備考1 = 備考1.Replace(ワード検索1, ワード置換)
-                行.set__備考(0, 備考1)
+                行._備考(0) = 備考1
             End If
         End If
         If 単位2 <> "" Then
             If 標準.判定_指定文字列を含む2018(単位2, ワード検索1) Then
                 単位2 = 単位2.Replace(ワード検索1, ワード置換)
-                行.set__単位(1, 単位2)
+                行._単位(1) = 単位2
             End If
         End If
         If 備考2 <> "" Then
             If 標準.判定_指定文字列を含む2018(備考2, ワード検索1) Then
                 備考2 = 備考2.Replace(ワード検索1, ワード置換)
-                行.set__備考(1, 備考2)
+                行._備考(1) = 備考2
             End If
         End If
 
@@ -536,7 +536,7 @@ Public Class 検索フォームクラス
         Select Case 行.パブ行属性
             Case 宣言.行属性.Cタイトル行
                 ノード.タイトル行の文字を上位ノードにコピー(参親父)
-            Case 宣言.行属性.A見積行, 宣言.行属性.B内訳行
+            Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                 ノード.親行の文字を下位ノードにコピー_各行(行, 参親父)
         End Select
 

@@ -140,7 +140,7 @@ Public Class アプリ帳票設定クラス
             Select Case Me.フォント_フォント番号_タイトル_印刷画面とも
                 Case フォント定義番号.明朝体
                     Return Me.フォント_印刷明朝
-                Case フォント定義番号.ゴシック
+                Case フォント定義番号.ゴシック体
                     Return Me.フォント_印刷ゴシック
                 Case Else
                     Return Me.フォント_印刷ゴシック
@@ -152,7 +152,7 @@ Public Class アプリ帳票設定クラス
             Select Case Me.フォント_フォント番号_文字_印刷画面とも
                 Case フォント定義番号.明朝体
                     Return Me.フォント_印刷明朝
-                Case フォント定義番号.ゴシック
+                Case フォント定義番号.ゴシック体
                     Return Me.フォント_印刷ゴシック
                 Case Else
                     Return Me.フォント_印刷ゴシック
@@ -174,7 +174,7 @@ Public Class アプリ帳票設定クラス
             Select Case Me.フォント_フォント番号_タイトル_印刷画面とも
                 Case フォント定義番号.明朝体
                     Return Me.フォント_画面タイトル明朝
-                Case フォント定義番号.ゴシック
+                Case フォント定義番号.ゴシック体
                     Return Me.フォント_画面タイトルゴシック
                 Case Else
                     Return Me.フォント_画面タイトルゴシック
@@ -186,7 +186,7 @@ Public Class アプリ帳票設定クラス
             Select Case Me.フォント_フォント番号_文字_印刷画面とも
                 Case フォント定義番号.明朝体
                     Return Me.フォント_画面明朝
-                Case フォント定義番号.ゴシック
+                Case フォント定義番号.ゴシック体
                     Return Me.フォント_画面ゴシック
                 Case Else
                     Return Me.フォント_画面ゴシック

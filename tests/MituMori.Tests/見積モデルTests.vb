@@ -1,0 +1,35 @@
+''' <summary>
+''' The estimate model as the grid drives it: rows typed into a sheet and its totals.
+''' </summary>
+Public Class 見積モデルTests
+
+    Private Shared Function 行を入力(親父 As 親父クラス, ノード As ノードクラス, 行 As Integer, 名称 As String, 数量 As String, 単価 As String) As ノードクラス
+        ノード.セルデータ更新_手入力でセル変更(行, 11, 名称, 親父)
+        ノード.セルデータ更新_手入力でセル変更(行, 親父._数量列0, 数量, 親父)
+        ノード.セルデータ更新_手入力でセル変更(行, 15, 単価, 親父)
+        Return ノード
+    End Function
+
+    <Fact>
+    Public Sub 入力した行の金額と合計が計算される()
+        Dim 親父 As New 親父クラス
+        Dim ノード As ノードクラス = 親父.指定ノード(0)
+        ノード.再配置_行数整理(親父)
+        行を入力(親父, ノード, 3, "型枠", "2", "1500")
+        行を入力(親父, ノード, 4, "鉄筋", "3*2", "100")
+
+        Assert.Equal(行属性.E通常行, ノード.行要素リスト(3).パブ行属性)
+        Assert.Equal(3600L, 親父.起動時処理合計フル更新(0))
+        Assert.True(親父.編集されました)
+    End Sub
+
+    <Fact>
+    Public Sub 計算式にならない数量は入らない()
+        Dim 親父 As New 親父クラス
+        Dim ノード As ノードクラス = 親父.指定ノード(0)
+        ノード.再配置_行数整理(親父)
+        行を入力(親父, ノード, 3, "型枠", "2+", "1500")
+        Assert.Equal(0L, 親父.起動時処理合計フル更新(0))
+    End Sub
+
+End Class
