@@ -2,8 +2,13 @@ Imports System.Threading
 
 Module Program
     Public メイン画面 As _MForm
+    ''' <summary>
+    ''' The file given on the command line; the main window opens it at start.
+    ''' </summary>
+    Public 起動時ファイルパス As String = ""
 
-    Sub Main()
+    Sub Main(ByVal 引数 As String())
+        If 引数.Length > 0 Then 起動時ファイルパス = 引数(0).Trim(Chr(34))
 
         'VB2008用の追加設定
         Application.SetCompatibleTextRenderingDefault(False)

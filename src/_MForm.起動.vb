@@ -14,8 +14,7 @@ Partial Public Class _MForm
         親父セッティング_起動時()
 
         ' The program restarts itself with a quoted path to open a file in a new process.
-        Dim 引数 As String() = Environment.GetCommandLineArgs()
-        If 引数.Length > 1 AndAlso 引数(1) <> "" Then ファイルコマンド_指定ファイルパスを拡張子別に処理(引数(1).Trim(Chr(34)))
+        If Program.起動時ファイルパス <> "" Then ファイルコマンド_指定ファイルパスを拡張子別に処理(Program.起動時ファイルパス)
     End Sub
 
     Private Sub _MForm_Shown(sender As Object, e As EventArgs) Handles Me.Shown
@@ -69,6 +68,8 @@ Partial Public Class _MForm
         Me.Text = プラ親父.ファイル名拡張子なし
         画面更新_設定変更やファイル変更時_各種ボタン表示更新()
         画面更新_上位ノード表示()
+        ' Opening the top sheet logs an undo entry, which marks the estimate edited.
+        プラ親父.編集されました = False
     End Sub
 #End Region
 

@@ -1,0 +1,70 @@
+''' <summary>
+''' Shared steps of the tests: the main window started as Program.Main starts it, answers to the
+''' program's own dialogs, and keys pressed in the grid.
+''' </summary>
+Public Module テスト用
+
+    ''' <summary>
+    ''' The texts of the dialogs that ダイアログに答える closed, newest last.
+    ''' </summary>
+    Public 答えたダイアログ As New List(Of String)
+
+    ''' <summary>
+    ''' Runs 操作; every modal dialog it opens (message boxes included) is closed with the next
+    ''' answer of 答え, the last answer repeating.
+    ''' </summary>
+    Public Sub ダイアログに答える(操作 As Action, ParamArray 答え As DialogResult())
+        Dim 番号 As Integer = 0
+        Dim タイマー As New Timer With {.Interval = 50}
+        AddHandler タイマー.Tick,
+            Sub()
+                For Each 画面 As Form In Application.OpenForms.Cast(Of Form).ToList()
+                    If 画面.Modal AndAlso 画面.Visible Then
+                        Dim 本文 = 画面.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                        答えたダイアログ.Add(画面.Text & "|" & If(本文 Is Nothing, "", 本文.GetValue(画面)) & "|" & String.Join("|", 画面.Controls.Cast(Of Control).Select(Function(c) c.Text)))
+                        画面.DialogResult = 答え(Math.Min(番号, 答え.Length - 1))
+                        番号 += 1
+                    End If
+                Next
+            End Sub
+        タイマー.Start()
+        Try
+            操作()
+        Finally
+            タイマー.Stop()
+            タイマー.Dispose()
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The main window, started as Program.Main starts it; the first-run checklist is closed.
+    ''' </summary>
+    Public Function メイン画面を開く() As _MForm
+        Dim 画面 As _MForm = Nothing
+        ダイアログに答える(
+            Sub()
+                画面 = New _MForm
+                画面.Show()
+                For i As Integer = 1 To 5
+                    Application.DoEvents()
+                Next
+            End Sub, DialogResult.OK)
+        Return 画面
+    End Function
+
+    ''' <summary>
+    ''' The estimate the main window holds (its private プラ親父).
+    ''' </summary>
+    Public Function 親父(画面 As _MForm) As 親父クラス
+        Return GetType(_MForm).GetProperty("プラ親父", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(画面)
+    End Function
+
+    ''' <summary>
+    ''' A key pressed in the grid, as the grid's KeyDown handler sees it.
+    ''' </summary>
+    Public Sub キー(画面 As _MForm, キー As Keys)
+        Dim 押す = GetType(Control).GetMethod("OnKeyDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        押す.Invoke(画面.DGV, {New KeyEventArgs(キー)})
+    End Sub
+
+End Module
