@@ -1,5 +1,5 @@
 ''' <summary>
-''' The program's start: the main window with an empty estimate.
+''' The program's start: the main window with an empty estimate, on the saved defaults.
 ''' </summary>
 Public Class 起動Tests
 
@@ -14,6 +14,23 @@ Public Class 起動Tests
         Finally
             画面.Close()
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub 保存された規定値で始まり初回チェックは一度だけ出る()
+        Dim 帳票 As New アプリ帳票設定クラス With {.デフォ文字列_小計 = "小計テスト"}
+        Dim 仮親父 As New 親父クラス With {.アプリ設定 = 帳票}
+        Assert.True(New FSOクラス().現在ファイル保存_帳票設定(仮親父, 宣言.パス_ファイルパス_デフォルトアプリ設定()))
+
+        Dim 画面 As _MForm = メイン画面を開く()
+        画面.Close()
+        Assert.Equal("小計テスト", 親父(画面).アプリ設定.デフォ文字列_小計)
+        Assert.False(親父(画面).ポプリ設定.初回起動です)
+
+        Dim 件数 As Integer = 答えたダイアログ.Count
+        画面 = メイン画面を開く()
+        画面.Close()
+        Assert.Equal(件数, 答えたダイアログ.Count)
     End Sub
 
 End Class
