@@ -74,6 +74,7 @@ Partial Public Class _MForm
             Me.消TB予算欄.Checked = False
         End If
 
+        画面更新_設定メニュー表示更新()
         画面更新実行_最近使ったファイルドロップボタン更新()
 
     End Sub

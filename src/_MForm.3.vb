@@ -154,7 +154,7 @@ Partial Public Class _MForm
         ファイルコマンド_読込_ファイル開く_表紙()
     End Sub
 
-    Private Sub エクセルひな形フォルダを開くToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub エクセルひな形フォルダを開くToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles エクセルひな形フォルダを開くToolStripMenuItem.Click
         呼び出しコマンド_エクセルひな形フォルダ()
     End Sub
 
@@ -515,19 +515,21 @@ Partial Public Class _MForm
     ''' <summary>
     ''' False selects cell type A; the type B item sets True.
     ''' </summary>
-    Private Sub タイプAToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub タイプAToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles タイプAToolStripMenuItem.Click
         共有メモリ.新セルモード = False
+        画面更新_設定メニュー表示更新()
     End Sub
 
-    Private Sub タイプBToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub タイプBToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles タイプBToolStripMenuItem.Click
         共有メモリ.新セルモード = True
+        画面更新_設定メニュー表示更新()
     End Sub
 
 #End Region
 
 #Region "ダウンロード"
 
-    Private Sub ToolStripButton11_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton11_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
         If MsgBox("購入方法を見ますか?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
             Process.Start("http://www.vendor.example/neobuy.htm")
         End If
@@ -538,14 +540,14 @@ Partial Public Class _MForm
 
 #Region "広告"
 
-    Private Sub ToolStripButton10_Click_2(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton10_Click_2(sender As Object, e As EventArgs) Handles ToolStripButton10.Click
         工程表開く()
     End Sub
 
-    Private Sub ToolStripButton13_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton13_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton13.Click
         工事写真開く()
     End Sub
-    Private Sub ToolStripButton14_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton14_Click(sender As Object, e As EventArgs) Handles ToolStripButton14.Click
         工程表開く()
     End Sub
 
@@ -567,7 +569,7 @@ Partial Public Class _MForm
             Process.Start("http://www.vendor.example/PictExp.htm")
         End If
     End Sub
-    Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs) Handles ToolStripButton15.Click
         工事写真開く()
     End Sub
 
@@ -575,11 +577,11 @@ Partial Public Class _MForm
 
 #Region "説明書"
 
-    Private Sub ToolStripButton9_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton9_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton9.Click
         説明書開く()
     End Sub
 
-    Private Sub ToolStripButton16_Click_1(sender As Object, e As EventArgs)
+    Private Sub ToolStripButton16_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton16.Click
         説明書開く()
     End Sub
 
@@ -599,7 +601,7 @@ Partial Public Class _MForm
     ''' <summary>
     ''' Opens the app's folder in My Documents with the shell's default handler.
     ''' </summary>
-    Private Sub えびす算のフォルダを開くToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub えびす算のフォルダを開くToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles えびす算のフォルダを開くToolStripMenuItem1.Click
         Dim ふぉるだ As String = パス_フォルダ_マイドキュ内アプリ()
         Process.Start(ふぉるだ)
     End Sub

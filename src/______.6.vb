@@ -551,6 +551,8 @@ Partial Public Class _表画面クラス
             e.Cancel = True
             Exit Sub
         End If
+        ' Cell input type B (共有メモリ.新セルモード) types in the grid's own cell; type A opens the popup editor.
+        If 共有メモリ.新セルモード Then Exit Sub
 
         Dim c某列_ As Integer = 参親父._数量列0
         Dim c某列2_ As Integer = 参親父._数量列1
