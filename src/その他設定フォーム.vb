@@ -23,7 +23,7 @@ Public Class その他設定フォーム
         MaximizeBox = False
         MinimizeBox = False
         StartPosition = FormStartPosition.CenterParent
-        ClientSize = New Size(360, 330)
+        ClientSize = New Size(360, 300)
 
         Cb丸め方法.Items.AddRange([Enum].GetNames(GetType(宣言.四則演算)))
 
