@@ -90,8 +90,13 @@ Partial Public Class _MForm
         System.Diagnostics.Process.Start(フォルダ)
     End Sub
 
+    ''' <summary>
+    ''' 0 opens the output page, 7 the cover page.
+    ''' </summary>
     Sub 呼び出し_帳票出力フォーム(ByVal 開くページ As Integer)
-        Throw New NotImplementedException()
+        Dim フォーム As New 帳票出力フォーム(Me, プラ親父, DGV.現在ノードID, 開くページ)
+        フォーム.ShowDialog(Me)
+        フォーム.Dispose()
     End Sub
 #End Region
 
