@@ -46,7 +46,7 @@ Public Class 帳票エクセル出力クラス
         For 順 As Integer = 0 To ノード順リスト.Count - 1
             Dim ノード As ノードクラス = ノード順リスト(順)
             Dim シート名 As String = 標準.文字列取得_パス禁止文字置換((順 + 1) & " " & ノード._タイトル名称).Replace("[", "_").Replace("]", "_")
-            シート名 = Left(シート名, 31)
+            シート名 = Left(シート名, 31).Trim()
             Dim シート As IXLWorksheet
             If ひな形シート Is Nothing Then
                 シート = ブック.AddWorksheet(シート名)
