@@ -65,7 +65,6 @@ Public Class エクセルTests
         Dim 画面 As _MForm = メイン画面を開く()
         Try
             二枚の見積を作る(親父(画面))
-            親父(画面).ポプリ設定.出力設定_エクセル出力範囲 = 処理範囲.最上位以下全て
             Using ブック = 出力されたブック(Sub() ダイアログに答える(Sub() 画面.エクセル保存ToolStripMenuItem.PerformClick(), DialogResult.OK))
                 Assert.Equal(2, ブック.Worksheets.Count)
                 Dim 上 = ブック.Worksheet(1)
@@ -115,7 +114,6 @@ Public Class エクセルTests
                 Sub() 出力フォームで(Sub() 画面.印刷ToolStripMenuItem.PerformClick(),
                     Sub(フォーム)
                         Assert.Same(フォーム.出力ページ, フォーム.タブ.SelectedTab)
-                        フォーム.Cエクセル範囲.SelectedIndex = 処理範囲.現在明細以下
                         フォーム.Cエクセル内容.SelectedIndex = エクセル出力内容.金抜
                         フォーム.Cエクセル保護.SelectedIndex = エクセルシート保護.単価備考以外
                         フォーム.Bエクセル.PerformClick()
