@@ -86,6 +86,10 @@ Public Class 帳票出力フォーム
         AddHandler B表紙出力.Click, AddressOf B表紙出力_Click
         AddHandler B表紙保存.Click, AddressOf B表紙保存_Click
         AddHandler B表紙読込.Click, AddressOf B表紙読込_Click
+        ' The cover texts are kept with the estimate, so editing them is an edit of the estimate.
+        For Each 箱 As TextBox In T表紙
+            AddHandler 箱.TextChanged, Sub() 参親父.編集されました = True
+        Next
     End Sub
 
     Private Shared Function 選択箱(ByVal 項目 As String()) As ComboBox
@@ -184,6 +188,7 @@ Public Class 帳票出力フォーム
 
     Private Sub C書式_SelectedIndexChanged(ByVal sender As Object, ByVal e As EventArgs)
         参親父.表紙内容くん.セット書式(C書式.SelectedIndex + 1)
+        参親父.編集されました = True
         表紙アドレス更新()
     End Sub
 
