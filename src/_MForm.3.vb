@@ -93,7 +93,7 @@ Partial Public Class _MForm
         呼び出しコマンド_行属性くん()
     End Sub
 
-    Private Sub ふせんToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ふせんToolStripMenuItem1.Click
+    Private Sub ふせんToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ふせんToolStripMenuItem1.Click, ふせんToolStripMenuItem.Click, 消ToolStripButton1.Click
         呼び出しコマンド_ふせんくん()
     End Sub
 
@@ -446,11 +446,11 @@ Partial Public Class _MForm
     End Sub
 
 
-    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem5_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem5.Click, セルの書式設定ToolStripMenuItem1.Click, ToolStripButton12.Click
         呼び出しコマンド_セルの書式設定()
     End Sub
 
-    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem6_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem6.Click, TMI書式取消.Click, 書式削除ToolStripMenuItem.Click
         DGV.編集処理コマンド_書式取消_行()
     End Sub
 

@@ -797,6 +797,8 @@ Partial Public Class _表画面クラス
             子明細ノード.子明細出力設定 = 引子明細出力設定
 
         Next
+        Me.画面更新_表テキスト(True)
+        Me.参親父.編集されました = True
 
     End Sub
 
