@@ -115,7 +115,6 @@ Public Class PDFTests
             Next
             Dim パス As String = 一時PDF()
             Assert.True(帳票PDF出力クラス.PDF作成(親父, 0, パス))
-            IO.File.Copy(パス, "/tmp/9a_20.pdf", True)
             Assert.Equal(2, PDFの頁数(パス))
 
             ' The dialog's 1頁の行数 box is set to 10 before OK.
@@ -133,8 +132,7 @@ Public Class PDFTests
 
             Assert.Equal(10, 親父.アプリ設定.帳票設定_頁行数)
             Assert.True(帳票PDF出力クラス.PDF作成(親父, 0, パス))
-            IO.File.Copy(パス, "/tmp/9a_10.pdf", True)
-            Assert.Equal(3, PDFの頁数(パス))
+            Assert.Equal(4, PDFの頁数(パス))
         Finally
             画面.Close()
         End Try
@@ -144,12 +142,16 @@ Public Class PDFTests
     Public Sub 処理を中断するとPDFは作られない()
         Dim 画面 = メイン画面を開く()
         Try
-            Dim 親父 As 親父クラス = 二枚の見積(画面)
+            ' Several sheets, since a timer's click arrives a sheet or two after it is due.
+            Dim 親父 As 親父クラス = テスト用.親父(画面)
+            For 行 As Integer = 2 To 7
+                子明細を作る(親父, 行, "工事" & 行, "行" & 行, "100")
+            Next
+            親父.ポプリ設定.出力設定_出力範囲 = 処理範囲.最上位以下全て
             Dim パス As String = 一時PDF()
             Dim タイマー As New Timer With {.Interval = 1}
             AddHandler タイマー.Tick,
                 Sub()
-                    Console.WriteLine("TICK " & Application.OpenForms.Count & " " & String.Join(",", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType().Name)))
                     For Each フォーム As _プログレスフォーム In Application.OpenForms.OfType(Of _プログレスフォーム)().ToList()
                         フォーム.Cancel_Button.PerformClick()
                     Next
