@@ -139,11 +139,12 @@ Public Class 帳票PDF出力クラス
                         揃え = iTextSharp.text.Element.ALIGN_RIGHT
                 End Select
 
-                ' Two-line text takes the upper and lower halves of the cell.
+                ' Two-line text takes the upper and lower halves of the cell, set small enough for both.
                 Dim 行文字 As String() = 文字列.Replace(vbCrLf, vbLf).Split(vbLf)
                 If 行文字.Length > 1 Then
-                    文字を置く(cb, 文字フォント, 文字サイズ, 行文字(0), 位置くん.セル上レクト(セル, 文字サイズ, 引親父), 揃え, 引親父.ポプリ設定.出力設定_自動縮小する)
-                    文字を置く(cb, 文字フォント, 文字サイズ, 行文字(1), 位置くん.セル下レクト(セル, 文字サイズ, 引親父), 揃え, 引親父.ポプリ設定.出力設定_自動縮小する)
+                    Dim 二行サイズ As Single = Math.Min(文字サイズ, セル.Height / 2.6F)
+                    文字を置く(cb, 文字フォント, 二行サイズ, 行文字(0), 位置くん.セル上レクト(セル, 二行サイズ, 引親父), 揃え, 引親父.ポプリ設定.出力設定_自動縮小する)
+                    文字を置く(cb, 文字フォント, 二行サイズ, 行文字(1), 位置くん.セル下レクト(セル, 二行サイズ, 引親父), 揃え, 引親父.ポプリ設定.出力設定_自動縮小する)
                 Else
                     文字を置く(cb, 文字フォント, 文字サイズ, 文字列, 位置くん.セル中レクト(セル, 文字サイズ, 引親父), 揃え, 引親父.ポプリ設定.出力設定_自動縮小する)
                 End If

@@ -84,7 +84,8 @@ Public Class 帳票設定フォーム
         Me.ShowInTaskbar = False
         Me.StartPosition = FormStartPosition.CenterParent
 
-        Dim 表 As New TableLayoutPanel With {.ColumnCount = 2, .Dock = DockStyle.Fill, .AutoScroll = True, .Padding = New Padding(8)}
+        ' One row more than the fields, so the last field's row keeps its height.
+        Dim 表 As New TableLayoutPanel With {.ColumnCount = 2, .RowCount = 項目リスト.Length + 1, .Dock = DockStyle.Fill, .AutoScroll = True, .Padding = New Padding(8)}
         For Each 一項目 As 項目 In 項目リスト
             Dim 値 As Object = 持ち主(一項目).GetType().GetField(一項目.フィールド).GetValue(持ち主(一項目))
             Dim 欄 As Control
