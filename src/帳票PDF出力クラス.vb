@@ -63,7 +63,7 @@ Public Class 帳票PDF出力クラス
     ''' The sheets in output order. 別紙明細出力場所 places the separate sheets (with the sheets under
     ''' them) after their parent sheet, at the end, or nowhere; 出力しない sheets are never listed.
     ''' </summary>
-    Friend Shared Function 出力ノード順リスト(ByVal 引親父 As 親父クラス, ByVal 引現在ノードID As Integer) As List(Of ノードクラス)
+    Private Shared Function 出力ノード順リスト(ByVal 引親父 As 親父クラス, ByVal 引現在ノードID As Integer) As List(Of ノードクラス)
         Dim 範囲 As 宣言.処理範囲 = 引親父.ポプリ設定.出力設定_出力範囲
         Dim 場所 As 宣言.別紙明細出力場所 = 引親父.ポプリ設定.出力設定_別紙明細出力場所
         If 場所 = 宣言.別紙明細出力場所.明細の後 OrElse 範囲 = 宣言.処理範囲.現在明細のみ Then

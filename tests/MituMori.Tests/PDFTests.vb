@@ -51,8 +51,11 @@ Public Class PDFTests
         Return 頁数
     End Function
 
-    Private Shared Function 一時PDF() As String
-        Return IO.Path.Combine(IO.Path.GetTempPath(), Guid.NewGuid().ToString() & ".pdf")
+    ''' <summary>
+    ''' A new path in the test run's own home folder, which tests/run removes afterwards.
+    ''' </summary>
+    Private Shared Function 一時パス(名前 As String) As String
+        Return IO.Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments), Guid.NewGuid().ToString() & 名前)
     End Function
 
     <Fact>
@@ -62,7 +65,7 @@ Public Class PDFTests
         Try
             二枚の見積(画面)
             ' With no program on PATH the system has no viewer to open the PDF with.
-            Environment.SetEnvironmentVariable("PATH", IO.Path.GetTempPath())
+            Environment.SetEnvironmentVariable("PATH", IO.Directory.CreateDirectory(一時パス("")).FullName)
             ダイアログに答える(Sub() 画面.PDF出力ToolStripMenuItem.PerformClick(), DialogResult.OK)
             Environment.SetEnvironmentVariable("PATH", PATH)
 
@@ -89,7 +92,7 @@ Public Class PDFTests
             子明細を作る(親父, 3, "除外工事", "除外の行", "100").子明細出力設定 = 子明細出力設定.出力しない
             子明細を作る(親父, 4, "通常工事", "通常の行", "100")
             親父.ポプリ設定.出力設定_出力範囲 = 処理範囲.最上位以下全て
-            Dim パス As String = 一時PDF()
+            Dim パス As String = 一時パス(".pdf")
 
             Assert.True(帳票PDF出力クラス.PDF作成(親父, 0, パス))
             Dim 文字 As String = PDFの文字(パス)
@@ -113,7 +116,7 @@ Public Class PDFTests
             For 行 As Integer = 4 To 14
                 行を入力(親父, 子, 行, "資材" & 行, "1", "10")
             Next
-            Dim パス As String = 一時PDF()
+            Dim パス As String = 一時パス(".pdf")
             Assert.True(帳票PDF出力クラス.PDF作成(親父, 0, パス))
             Assert.Equal(2, PDFの頁数(パス))
 
@@ -148,7 +151,7 @@ Public Class PDFTests
                 子明細を作る(親父, 行, "工事" & 行, "行" & 行, "100")
             Next
             親父.ポプリ設定.出力設定_出力範囲 = 処理範囲.最上位以下全て
-            Dim パス As String = 一時PDF()
+            Dim パス As String = 一時パス(".pdf")
             Dim タイマー As New Timer With {.Interval = 1}
             AddHandler タイマー.Tick,
                 Sub()
