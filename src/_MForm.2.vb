@@ -74,6 +74,9 @@ Partial Public Class _MForm
             Me.消TB予算欄.Checked = False
         End If
 
+        ' Overwriting a child detail only makes sense while one is open.
+        Me.ボタン保存3子明細上書保存.Enabled = 共有メモリ.子明細起動です
+
         画面更新実行_最近使ったファイルドロップボタン更新()
 
     End Sub
@@ -606,6 +609,8 @@ Partial Public Class _MForm
         Dim 読込ファイル成功 As Boolean
         Dim 開こうとしていたノードID As Integer
         読込ファイル成功 = f.既存ファイル開く_親父ファイル(仮ファイルフルパス, プラ親父)
+        ' A file that is not an estimate leaves the open estimate as it was.
+        If Not 読込ファイル成功 Then Return False
 
         ' The startup backup depends on the behaviour setting and is made right after the file is
         ' read.

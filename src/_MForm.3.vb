@@ -242,7 +242,7 @@ Partial Public Class _MForm
         コマンド_行切り取り()
     End Sub
 
-    Private Sub ボタン保存5上書保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ボタン保存5上書保存.Click
+    Private Sub ボタン保存5上書保存_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ボタン保存5上書保存.Click, ボタン保存4上書保存.Click
         ファイルコマンド_上書き保存()
     End Sub
 
@@ -458,9 +458,11 @@ Partial Public Class _MForm
 
 #Region "自動保存"
 
-    Private Sub するToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub するToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles B自動保存10.Click
         プラ親父.ポプリ設定.動作設定_自動保存する = True
         プラ親父.ポプリ設定.動作設定_自動保存間隔 = 10
+        共有メモリ.自動保存間隔 = プラ親父.ポプリ設定.動作設定_自動保存間隔
+        画面更新_設定変更やファイル変更時_各種ボタン表示更新()
         MsgBox("10分間に設定しました")
     End Sub
 
@@ -468,11 +470,12 @@ Partial Public Class _MForm
     ''' Even when turning autosave off, the interval is reset to 10 and one autosave runs
     ''' immediately.
     ''' </summary>
-    Private Sub しないToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub しないToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles B自動保存しない.Click
         プラ親父.ポプリ設定.動作設定_自動保存する = False
         プラ親父.ポプリ設定.動作設定_自動保存間隔 = 10
         共有メモリ.自動保存間隔 = プラ親父.ポプリ設定.動作設定_自動保存間隔
         コマンド自動保存実行()
+        画面更新_設定変更やファイル変更時_各種ボタン表示更新()
         MsgBox("自動保存しないように設定しました" & vbCrLf & _
                "動作が不安定な場合は設定してください")
     End Sub
@@ -481,35 +484,41 @@ Partial Public Class _MForm
     ''' The interval is in minutes, as the message says. It is copied to 共有メモリ so the shared value
     ''' matches, and one save runs right away.
     ''' </summary>
-    Private Sub 分ToolStripMenuItem_Click(sender As Object, e As EventArgs)
+    Private Sub 分ToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles B自動保存30.Click
         プラ親父.ポプリ設定.動作設定_自動保存する = True
         プラ親父.ポプリ設定.動作設定_自動保存間隔 = 30
         共有メモリ.自動保存間隔 = プラ親父.ポプリ設定.動作設定_自動保存間隔
         コマンド自動保存実行()
+        画面更新_設定変更やファイル変更時_各種ボタン表示更新()
         MsgBox("30分間に設定しました")
     End Sub
 
-    Private Sub 分ToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 分ToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles B自動保存60.Click
         プラ親父.ポプリ設定.動作設定_自動保存する = True
         プラ親父.ポプリ設定.動作設定_自動保存間隔 = 60
         共有メモリ.自動保存間隔 = プラ親父.ポプリ設定.動作設定_自動保存間隔
         コマンド自動保存実行()
+        画面更新_設定変更やファイル変更時_各種ボタン表示更新()
         MsgBox("60分間に設定しました")
     End Sub
 
     ''' <summary>
     ''' Runs from the grid's autosave event and from the interval menu items. The target path is
-    ''' built from the current file path and プラ親父.
+    ''' built from the current file path and プラ親父. The next autosave is due one interval later.
     ''' </summary>
     Public Sub コマンド自動保存実行()
         Dim 現在パス As String = プラ親父.現在ファイルフルパス
         Dim 保存パス As String = パス_ファイル_自動保存ファイル(現在パス, プラ親父)
         Dim fso As New FSOクラス
         fso.バックアップ保存_親父(プラ親父, 保存パス)
+        共有メモリ.無保存警告時間 = Date.Now.AddMinutes(共有メモリ.自動保存間隔)
     End Sub
 
+    ''' <summary>
+    ''' The grid asks once the interval has passed; with autosave set to しない nothing is written.
+    ''' </summary>
     Private Sub DGV_イベント_自動保存呼出() Handles DGV.イベント_自動保存呼出
-        コマンド自動保存実行()
+        If プラ親父.ポプリ設定.動作設定_自動保存する Then コマンド自動保存実行()
     End Sub
 
     ''' <summary>
@@ -588,11 +597,11 @@ Partial Public Class _MForm
             Process.Start("http://www.vendor.example/DLDATA000/EBIS2.pdf")
         End If
     End Sub
-    Private Sub 開くToolStripMenuItem_Click_1(sender As Object, e As EventArgs)
+    Private Sub 開くToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles 開くToolStripMenuItem.Click
         ファイルコマンド_読込_ファイル開く_親父または子明細(False)
     End Sub
 
-    Private Sub 開くToolStripMenuItem1_Click(sender As Object, e As EventArgs)
+    Private Sub 開くToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles 開くToolStripMenuItem1.Click
         ファイルコマンド_読込_ファイル開く_親父または子明細(False)
     End Sub
 
