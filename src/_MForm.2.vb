@@ -647,10 +647,8 @@ Partial Public Class _MForm
         Dim takoFullPath As String
         takoFullPath = パス_ファイル_タイムリーバックアップファイル(コピー元ファイルフルパス, プラ親父, "起動時バックアップ")
 
-        ' Only error dialogs are shown. If the user cancels one, the copy is skipped without an
-        ' exception and the function still returns True.
-        My.Computer.FileSystem.CopyFile(コピー元ファイルフルパス, takoFullPath _
-       , Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+        ' A plain copy: Mono's UIOption overload of My.Computer.FileSystem.CopyFile copies a folder.
+        System.IO.File.Copy(コピー元ファイルフルパス, takoFullPath, True)
 
         Return True
 
