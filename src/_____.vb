@@ -133,9 +133,9 @@ Public Class 親父クラス
 
     Public ReadOnly Property 現在ファイルフルパス As String
         Get
-            ' Upper-cased, so comparisons of this path ignore case. With an empty folder this is
-            ' just the file name.
-            Return System.IO.Path.Combine(Me.現在フォルダフルパス, Me.現在ファイル名).ToUpper
+            ' Kept as written, so the file saved is the one opened on a case-sensitive file system.
+            ' With an empty folder this is just the file name.
+            Return System.IO.Path.Combine(Me.現在フォルダフルパス, Me.現在ファイル名)
         End Get
     End Property
 

@@ -25,7 +25,7 @@ Public Class ファイルTests
     ''' </summary>
     <Fact>
     Public Sub 保存した見積りは起動時と最近使ったファイルから同じ行で開く()
-        Dim パス As String = 見積書パス("保存テスト.EBS")
+        Dim パス As String = 見積書パス("Mitsumori保存.EBS")
         Dim 画面 As _MForm = メイン画面を開く()
         Try
             行を入力(画面, 親父(画面).指定ノード(0), 3, "型枠", "2", "1500")
@@ -47,7 +47,7 @@ Public Class ファイルTests
         Try
             Assert.Equal("型枠", 親父(画面).指定ノード(0).行要素リスト(3)._名称)
             Assert.Equal(3000L, 親父(画面).起動時処理合計フル更新(0))
-            Assert.Equal("保存テスト", 画面.Text)
+            Assert.Equal("Mitsumori保存", 画面.Text)
             画面.終了ToolStripMenuItem.PerformClick()
             Assert.False(画面.Visible)
         Finally
