@@ -75,6 +75,9 @@ Partial Public Class _MForm
         End If
 
         画面更新_設定メニュー表示更新()
+        ' Overwriting a child detail only makes sense while one is open.
+        Me.ボタン保存3子明細上書保存.Enabled = 共有メモリ.子明細起動です
+
         画面更新実行_最近使ったファイルドロップボタン更新()
 
     End Sub
@@ -607,6 +610,8 @@ Partial Public Class _MForm
         Dim 読込ファイル成功 As Boolean
         Dim 開こうとしていたノードID As Integer
         読込ファイル成功 = f.既存ファイル開く_親父ファイル(仮ファイルフルパス, プラ親父)
+        ' A file that is not an estimate leaves the open estimate as it was.
+        If Not 読込ファイル成功 Then Return False
 
         ' The startup backup depends on the behaviour setting and is made right after the file is
         ' read.
@@ -643,10 +648,8 @@ Partial Public Class _MForm
         Dim takoFullPath As String
         takoFullPath = パス_ファイル_タイムリーバックアップファイル(コピー元ファイルフルパス, プラ親父, "起動時バックアップ")
 
-        ' Only error dialogs are shown. If the user cancels one, the copy is skipped without an
-        ' exception and the function still returns True.
-        My.Computer.FileSystem.CopyFile(コピー元ファイルフルパス, takoFullPath _
-       , Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.UICancelOption.DoNothing)
+        ' A plain copy: Mono's UIOption overload of My.Computer.FileSystem.CopyFile copies a folder.
+        System.IO.File.Copy(コピー元ファイルフルパス, takoFullPath, True)
 
         Return True
 
