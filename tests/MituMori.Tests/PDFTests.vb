@@ -79,7 +79,7 @@ Public Class PDFTests
             Assert.Equal(2, PDFの頁数(パス))
         Finally
             Environment.SetEnvironmentVariable("PATH", PATH)
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -103,7 +103,7 @@ Public Class PDFTests
             Assert.True(帳票PDF出力クラス.PDF作成(親父, 0, パス))
             Assert.DoesNotContain("別紙の行", PDFの文字(パス))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -137,7 +137,7 @@ Public Class PDFTests
             Assert.True(帳票PDF出力クラス.PDF作成(親父, 0, パス))
             Assert.Equal(4, PDFの頁数(パス))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -166,7 +166,7 @@ Public Class PDFTests
             Assert.False(結果)
             Assert.False(IO.File.Exists(パス))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 

@@ -56,14 +56,13 @@ Public Class エクセルTests
         End Try
     End Sub
 
-    Private Shared Sub 閉じる(画面 As _MForm)
-        ダイアログに答える(Sub() 画面.Close(), DialogResult.No)
-    End Sub
-
     <Fact>
     Public Sub エクセル出力に二枚の明細の行が出る()
         Dim 画面 As _MForm = メイン画面を開く()
         Try
+            ' The behaviour settings saved by an earlier window may hold other choices.
+            親父(画面).ポプリ設定.出力設定_エクセル内容 = エクセル出力内容.見積
+            親父(画面).ポプリ設定.出力設定_エクセル保護する = エクセルシート保護.シート保護しない
             二枚の見積を作る(親父(画面))
             Using ブック = 出力されたブック(Sub() ダイアログに答える(Sub() 画面.エクセル保存ToolStripMenuItem.PerformClick(), DialogResult.OK))
                 Assert.Equal(2, ブック.Worksheets.Count)

@@ -33,7 +33,7 @@ Public Class セル編集Tests
             Assert.Equal("φ100", 画面.DGV(12, 4).Value)
             Assert.Equal(行属性.D文字行, 行(画面, 4).パブ行属性)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -48,7 +48,7 @@ Public Class セル編集Tests
             Assert.Equal("杭" & vbCrLf & "鋼管", 行(画面, 3)._名称)
             Assert.Equal("型枠" & vbCrLf, 行(画面, 4)._名称)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -69,7 +69,7 @@ Public Class セル編集Tests
             Assert.Equal("本", 貼った行._単位(0))
             Assert.Equal(3600L, 親父(画面).起動時処理合計フル更新(0))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -86,7 +86,7 @@ Public Class セル編集Tests
             キー(画面, Keys.Delete)
             Assert.Equal("", 行(画面, 3)._名称)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -99,7 +99,7 @@ Public Class セル編集Tests
             キー(画面, Keys.F3)
             Assert.Equal("型枠", 行(画面, 5)._名称)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -120,7 +120,7 @@ Public Class セル編集Tests
             Assert.Equal("型枠", 行(画面, 4)._名称)
             Assert.Equal(行属性.E通常行, 行(画面, 4).パブ行属性)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -141,7 +141,7 @@ Public Class セル編集Tests
             画面.Fメモ0.PerformClick()
             Assert.Equal(0, 行(画面, 3).ふせん1から8)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -172,7 +172,7 @@ Public Class セル編集Tests
             画面.TMI別紙_別紙.PerformClick()
             Assert.Equal("別子▼", 画面.DGV.参現在ノード.行属性文字(3, 見積))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -200,7 +200,7 @@ Public Class セル編集Tests
             Assert.True(ファイル.既存ファイル開く_親父ファイル(見積.現在ファイルフルパス, 読んだ))
             Assert.Equal(宣言.フォント定義番号.明朝体, 読んだ.指定ノード(0).行要素リスト(3).セル書式リストくん.実体書式リスト(0).フォント番号)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -226,7 +226,7 @@ Public Class セル編集Tests
             Assert.Null(行(画面, 3).セル書式リストくん)
             Assert.False(行(画面, 3).名称と仕様を連結する)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -254,7 +254,7 @@ Public Class セル編集Tests
             Assert.Equal("m2", 行(画面, 3)._単位(0))
             Assert.Equal("m2", 画面.DGV(単位列, 3).Value)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 

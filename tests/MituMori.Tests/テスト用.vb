@@ -53,6 +53,13 @@ Public Module テスト用
     End Function
 
     ''' <summary>
+    ''' Closes the main window; an edited estimate is not saved (the save question is answered No).
+    ''' </summary>
+    Public Sub 閉じる(画面 As _MForm)
+        ダイアログに答える(Sub() 画面.Close(), DialogResult.No)
+    End Sub
+
+    ''' <summary>
     ''' The estimate the main window holds (its private プラ親父).
     ''' </summary>
     Public Function 親父(画面 As _MForm) As 親父クラス

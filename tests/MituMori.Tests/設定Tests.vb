@@ -59,7 +59,7 @@ Public Class 設定Tests
                     f.DialogResult = DialogResult.OK
                 End Sub)
             Assert.False(親父(画面).ポプリ設定.動作設定_IME自動切替します)
-            画面.Close()
+            閉じる(画面)
 
             画面 = メイン画面を開く()
             Dim 設定 As ポプリ動作設定クラス = 親父(画面).ポプリ設定
@@ -76,7 +76,7 @@ Public Class 設定Tests
                 End Sub)
             Assert.False(親父(画面).ポプリ設定.動作設定_IME自動切替します)
         Finally
-            画面.Close()
+            閉じる(画面)
             設定ファイルを戻す(元)
         End Try
     End Sub
@@ -95,12 +95,12 @@ Public Class 設定Tests
                 End Sub)
             Assert.Equal("値引交渉", 親父(画面).ポプリ設定.文字列リスト_ふせん(3))
             Assert.Equal("値引交渉", 画面.Fメモ3.Text)
-            画面.Close()
+            閉じる(画面)
 
             画面 = メイン画面を開く()
             Assert.Equal("値引交渉", 画面.Fメモ3.Text)
         Finally
-            画面.Close()
+            閉じる(画面)
             設定ファイルを戻す(元)
         End Try
     End Sub
@@ -124,7 +124,7 @@ Public Class 設定Tests
             ノード.セルデータ更新_手入力でセル変更(3, 親._単位列0, "31", 親)
             Assert.Equal("坪", ノード.行要素リスト(3)._単位(0))
         Finally
-            画面.Close()
+            閉じる(画面)
             設定ファイルを戻す(元)
         End Try
     End Sub
@@ -154,7 +154,7 @@ Public Class 設定Tests
             Assert.False(画面.DGV.IsCurrentCellInEditMode)
         Finally
             共有メモリ.新セルモード = False
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -175,7 +175,7 @@ Public Class 設定Tests
             Assert.True(親父(画面).ポプリ設定.動作設定_IME自動切替します)
             Assert.Equal("要再確認", 画面.Fメモ1.Text)
         Finally
-            画面.Close()
+            閉じる(画面)
             設定ファイルを戻す(元)
         End Try
     End Sub
@@ -192,7 +192,7 @@ Public Class 設定Tests
                     f.TBメルアド.Text = "yamada@example.jp"
                     f.AcceptButton.PerformClick()
                 End Sub)
-            画面.Close()
+            閉じる(画面)
 
             画面 = メイン画面を開く()
             Assert.Equal("山田太郎", 画面.脳テスト.使用者)
@@ -200,7 +200,7 @@ Public Class 設定Tests
             Assert.Equal(-1, 画面.脳テスト.CODE)
             Assert.Equal(開始日, 画面.脳テスト.使用開始日)
         Finally
-            画面.Close()
+            閉じる(画面)
             設定ファイルを戻す(元)
         End Try
     End Sub
