@@ -230,7 +230,7 @@ Partial Public Class _MForm
         共有メモリ.ログ記録(文字列)
 
     End Sub
-    Sub 画面更新_安藤さん()
+    Sub 画面更新_安藤さん() Handles DGV.イベント_安藤更新
         画面更新_コマンド文字更新(安藤さん.今文字)
 
         ' Undo needs at least two entries in 安藤リスト, while redo needs only one in 里道リスト. Buttons 1
@@ -807,12 +807,12 @@ Partial Public Class _MForm
 
 #Region "					コマンド_内部       "
 
-    Private Sub コマンド_安藤里道_元に戻る()
+    Private Sub コマンド_安藤里道_元に戻る() Handles DGV.ボタンイベント_CTRL_Zボタン
         安藤さん.安藤実行()
         画面更新コマンド_ファイルノード更新時_表テキスト更新なし()
         画面更新_コマンド文字更新("元に戻しました")
     End Sub
-    Private Sub コマンド_安藤里道_やり直し()
+    Private Sub コマンド_安藤里道_やり直し() Handles DGV.ボタンイベント_CTRL_Yボタン
         安藤さん.里道実行()
         画面更新コマンド_ファイルノード更新時_表テキスト更新なし()
         画面更新_コマンド文字更新("やり直しました")

@@ -85,11 +85,11 @@ Partial Public Class _MForm
         呼び出しコマンド_右クリックメニュー()
     End Sub
 
-    Private Sub 行メニューToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 行メニューToolStripMenuItem1.Click
+    Private Sub 行メニューToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 行メニューToolStripMenuItem1.Click, 行メニューToolStripMenuItem.Click
         呼び出しコマンド_行メニューくん()
     End Sub
 
-    Private Sub 行属性ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 行属性ToolStripMenuItem.Click
+    Private Sub 行属性ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 行属性ToolStripMenuItem.Click, 行の属性変更ToolStripMenuItem1.Click
         呼び出しコマンド_行属性くん()
     End Sub
 
@@ -222,11 +222,11 @@ Partial Public Class _MForm
         コマンド_合計再配置()
     End Sub
 
-    Private Sub 小々計行m_Click(sender As Object, e As EventArgs) Handles 属BTN小々計行.Click
+    Private Sub 小々計行m_Click(sender As Object, e As EventArgs) Handles 属BTN小々計行.Click, 小小計ToolStripMenuItem10.Click
         DGV.行コマンド_属性変更(行属性.I小小計)
     End Sub
 
-    Private Sub 中計行ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 属BTN中計行.Click
+    Private Sub 中計行ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 属BTN中計行.Click, 中計ToolStripMenuItem8.Click
         DGV.行コマンド_属性変更(行属性.K中計)
     End Sub
 
@@ -263,11 +263,11 @@ Partial Public Class _MForm
         呼び出しコマンド_行属性くん()
     End Sub
 
-    Private Sub ToolStripButton29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton29.Click
+    Private Sub ToolStripButton29_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton29.Click, 属BTN行親.Click, 親行ToolStripMenuItem4.Click
         DGV.行コマンド_属性変更(行属性.G親行)
     End Sub
 
-    Private Sub ToolStripButton31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton31.Click
+    Private Sub ToolStripButton31_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton31.Click, 属BTN小計の行.Click, 小計ToolStripMenuItem9.Click
         DGV.行コマンド_属性変更(行属性.J小計)
     End Sub
 
@@ -402,11 +402,11 @@ Partial Public Class _MForm
         呼び出し_帳票出力フォーム(7)
     End Sub
 
-    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click
+    Private Sub ToolStripButton7_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton7.Click, 行を挿入ToolStripMenuItem.Click
         コマンド_行を挿入()
     End Sub
 
-    Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click
+    Private Sub ToolStripButton6_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton6.Click, BTN行削除.Click
         コマンド_行を削除()
     End Sub
 

@@ -8,12 +8,12 @@ Option Explicit On
 Partial Public Class _MForm
 
 #Region "行と頁と階層"
-    Sub コマンド_行を挿入()
+    Sub コマンド_行を挿入() Handles DGV.ボタンイベント_INSERTボタン
         画面更新_コマンド文字更新("行を挿入")
         DGV.行コマンド_行を挿入()
     End Sub
 
-    Sub コマンド_行を削除()
+    Sub コマンド_行を削除() Handles DGV.ボタンイベント_CTRL_DELETEボタン
         画面更新_コマンド文字更新("行を削除")
         DGV.行コマンド_行を削除()
     End Sub
@@ -61,15 +61,15 @@ Partial Public Class _MForm
 #End Region
 
 #Region "メニュー呼び出し"
-    Sub 呼び出しコマンド_右クリックメニュー()
+    Sub 呼び出しコマンド_右クリックメニュー() Handles DGV.イベント_一般セルが右クリックされた, DGV.ボタンイベント_CTRL_RIGHTボタン
         CMS編集.Show(Cursor.Position)
     End Sub
 
-    Sub 呼び出しコマンド_行メニューくん()
+    Sub 呼び出しコマンド_行メニューくん() Handles DGV.イベント_行メニュークリックされた, DGV.ボタンイベント_CTRL_LEFTボタン
         CMS行.Show(Cursor.Position)
     End Sub
 
-    Sub 呼び出しコマンド_行属性くん()
+    Sub 呼び出しコマンド_行属性くん() Handles DGV.イベント_行属性クリックされた
         CMS属性.Show(Cursor.Position)
     End Sub
 

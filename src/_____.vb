@@ -484,7 +484,7 @@ Public Class 親父クラス
         '安藤里道命令
         For xIdx As Integer = 0 To ノード実体リスト.Count - 1
             If ノード実体リスト(xIdx).ノードID = 引安藤.ノード.ノードID Then
-                ノード実体リスト(xIdx) = 引安藤.ノード
+                ノード実体リスト(xIdx) = 拡張.深コピ(Of ノードクラス)(引安藤.ノード)
             End If
         Next
         Me.参画面.安藤里道実行_表処理(引安藤.ノード.ノードID)
