@@ -549,6 +549,14 @@ Partial Public Class _表画面クラス
     Public Sub セル選択_0から9を選択解除する()
         '2014/11/27
         For row = 0 To Me.Rows.Count - 1
+            ' .NET keeps a selected row's other cells selected when one of its cells is deselected;
+            ' Mono drops them all, so the row is turned into its cells from column 10 first.
+            If Me.Rows(row).Selected Then
+                Me.Rows(row).Selected = False
+                For col = 10 To Me.ColumnCount - 1
+                    Me.Item(col, row).Selected = True
+                Next col
+            End If
             ' Columns 0–9 are never formatted, cleared or included in cell commands, so every
             ' command strips them from the selection first.
             For col = 0 To 9

@@ -404,11 +404,7 @@ Partial Public Class _表画面クラス
     End Sub
 
     Public Sub セル選択_選択セルを全部行選択する()
-        For i1 As Integer = 0 To Rows.Count - 1
-            For i2 As Integer = 0 To 9
-                If Item(i2, i1).Selected Then Item(i2, i1).Selected = False
-            Next
-        Next
+        セル選択_0から9を選択解除する()
 
         If Me.SelectedCells.Count = 0 Then
             Me.CurrentCell = Nothing

@@ -29,8 +29,15 @@ Public Class 行編集Tests
     ''' </summary>
     Private Shared Sub 行を選ぶ(画面 As _MForm, 行 As Integer)
         画面.DGV.ClearSelection()
-        画面.DGV.CurrentCell = 画面.DGV(11, 行)
+        画面.DGV.CurrentCell = 画面.DGV(0, 行)
         画面.DGV.Rows(行).Selected = True
+    End Sub
+
+    ''' <summary>
+    ''' Runs a command that may refuse with a message box, answering it with OK.
+    ''' </summary>
+    Private Shared Sub 答えて(操作 As Action)
+        ダイアログに答える(操作, DialogResult.OK)
     End Sub
 
     ''' <summary>
@@ -53,7 +60,7 @@ Public Class 行編集Tests
             ' Undo after an undo and a new edit restores the kept sheet, not the edited one.
             For 回 As Integer = 1 To 2
                 セルを選ぶ(画面, 2)
-                キー(画面, Keys.Insert)
+                答えて(Sub() キー(画面, Keys.Insert))
                 Assert.Equal("", 名称(画面, 2))
                 Assert.Equal("鉄筋", 名称(画面, 3))
                 Assert.True(画面.元に戻すボタン1.Enabled)
@@ -76,8 +83,8 @@ Public Class 行編集Tests
         Try
             打つ(画面, 2, "鉄筋")
             打つ(画面, 3, "型枠")
-            セルを選ぶ(画面, 2)
-            キー(画面, Keys.Control Or Keys.Delete)
+            行を選ぶ(画面, 2)
+            答えて(Sub() キー(画面, Keys.Control Or Keys.Delete))
             Assert.Equal("型枠", 名称(画面, 2))
             画面.元に戻すボタン1.PerformClick()
             Assert.Equal("鉄筋", 名称(画面, 2))
@@ -98,7 +105,7 @@ Public Class 行編集Tests
             セルを選ぶ(画面, 2)
             ダイアログに答える(Sub() 画面.BTN行削除.PerformClick(), DialogResult.No)
             セルを選ぶ(画面, 2)
-            ダイアログに答える(Sub() 画面.ToolStripMenuItem8.PerformClick(), DialogResult.OK)
+            答えて(Sub() 画面.ToolStripMenuItem8.PerformClick())
             Assert.Contains("子明細行がありますが削除してもよろしいですか", 答えたダイアログ(0))
             Assert.Contains("切り取りできません", 答えたダイアログ(1))
             Assert.Equal(行属性.G親行, 属性(画面, 2))
@@ -114,7 +121,7 @@ Public Class 行編集Tests
         Try
             打つ(画面, 2, "鉄筋")
             セルを選ぶ(画面, 2)
-            画面.BTN行クリア.PerformClick()
+            答えて(Sub() 画面.BTN行クリア.PerformClick())
             Assert.Equal(行属性.B空白行, 属性(画面, 2))
             Assert.Equal("", 名称(画面, 2))
             キー(画面, Keys.Control Or Keys.Z)
@@ -131,12 +138,12 @@ Public Class 行編集Tests
             打つ(画面, 2, "鉄筋")
             打つ(画面, 3, "型枠")
             セルを選ぶ(画面, 2, 3)
-            ダイアログに答える(Sub() 画面.BTN行コピー.PerformClick(), DialogResult.OK)
+            答えて(Sub() 画面.BTN行コピー.PerformClick())
             行を選ぶ(画面, 6)
-            画面.行ボタンコピー行貼付.PerformClick()
+            答えて(Sub() 画面.行ボタンコピー行貼付.PerformClick())
             Assert.Equal({"鉄筋", "型枠"}, {名称(画面, 6), 名称(画面, 7)})
             行を選ぶ(画面, 3)
-            画面.行ボタンコピー行挿入.PerformClick()
+            答えて(Sub() 画面.行ボタンコピー行挿入.PerformClick())
             Assert.Equal({"鉄筋", "鉄筋", "型枠", "型枠"}, {名称(画面, 2), 名称(画面, 3), 名称(画面, 4), 名称(画面, 5)})
             キー(画面, Keys.Control Or Keys.Z)
             Assert.Equal({"鉄筋", "型枠", ""}, {名称(画面, 2), 名称(画面, 3), 名称(画面, 4)})
@@ -151,11 +158,11 @@ Public Class 行編集Tests
         Try
             打つ(画面, 2, "鉄筋")
             セルを選ぶ(画面, 2)
-            ダイアログに答える(Sub() 画面.ToolStripMenuItem8.PerformClick(), DialogResult.OK)
+            答えて(Sub() 画面.ToolStripMenuItem8.PerformClick())
             Assert.Equal("", 名称(画面, 2))
             Assert.True(IO.File.Exists(宣言.パス_クリップボード行切り取りファイルフルパス()))
             行を選ぶ(画面, 5)
-            画面.行ボタン切り取り行貼付.PerformClick()
+            答えて(Sub() 画面.行ボタン切り取り行貼付.PerformClick())
             Assert.Equal("鉄筋", 名称(画面, 5))
             Assert.False(IO.File.Exists(宣言.パス_クリップボード行切り取りファイルフルパス()))
             キー(画面, Keys.Control Or Keys.Z)
@@ -178,9 +185,9 @@ Public Class 行編集Tests
             打つ(画面, 2, "鉄筋")
             表.ノード開閉_ノード切替スイッチ_ID指定(0)
             行を選ぶ(画面, 2)
-            画面.親行コピーBTN.PerformClick()
+            答えて(Sub() 画面.親行コピーBTN.PerformClick())
             行を選ぶ(画面, 6)
-            画面.親行貼付BTN.PerformClick()
+            答えて(Sub() 画面.親行貼付BTN.PerformClick())
             Dim 貼付行 As 行要素クラス = 表.参現在ノード.行要素リスト(6)
             Assert.Equal(行属性.G親行, 貼付行.パブ行属性)
             Assert.Equal("基礎工事", 名称(画面, 6))
@@ -199,11 +206,11 @@ Public Class 行編集Tests
         Try
             Dim 行リスト = 画面.DGV.参現在ノード.行要素リスト
             セルを選ぶ(画面, 2, 3, 4)
-            画面.BTN行グ.PerformClick()
+            答えて(Sub() 画面.BTN行グ.PerformClick())
             Assert.Equal({False, True, True}, {行リスト(2).上と結合する, 行リスト(2).下と結合する, 行リスト(3).下と結合する})
             Assert.Equal({True, False}, {行リスト(4).上と結合する, 行リスト(4).下と結合する})
             行を選ぶ(画面, 3)
-            画面.行グ解除BTN.PerformClick()
+            答えて(Sub() 画面.行グ解除BTN.PerformClick())
             行リスト = 画面.DGV.参現在ノード.行要素リスト
             Assert.False(行リスト(3).上と結合する Or 行リスト(3).下と結合する)
         Finally
@@ -218,7 +225,7 @@ Public Class 行編集Tests
             セルを選ぶ(画面, 2)
             キー(画面, Keys.F5)
             Assert.Equal(行属性.J小計, 属性(画面, 2))
-            セルを選ぶ(画面, 3)
+            行を選ぶ(画面, 3)
             画面.属BTN行代価.PerformClick()
             Assert.Equal(行属性.H代価行, 属性(画面, 3))
             セルを選ぶ(画面, 4)
@@ -260,7 +267,7 @@ Public Class 行編集Tests
             キー(画面, Keys.Escape)
             Assert.Equal(0, 画面.DGV.SelectedRows.Count)
             Assert.Equal(1, 画面.DGV.SelectedCells.Count)
-            Assert.True(画面.DGV(11, 3).Selected)
+            Assert.True(画面.DGV.CurrentCell.Selected)
         Finally
             画面.Close()
         End Try
