@@ -477,8 +477,9 @@ Public Class 親父クラス
     End Function
 
     ''' <summary>
-    ''' Replaces the entry with the same ID in place, so list order is kept. The screen is refreshed
-    ''' even when no entry matched. Always returns True.
+    ''' Replaces the entry with the same ID in place, so list order is kept, with a copy, so later
+    ''' edits leave the kept entry as it was. The screen is refreshed even when no entry matched.
+    ''' Always returns True.
     ''' </summary>
     Public Function 安藤里道実行(ByRef 引安藤 As 安藤里道構造体) As Boolean
         '安藤里道命令
