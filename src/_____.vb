@@ -477,14 +477,15 @@ Public Class 親父クラス
     End Function
 
     ''' <summary>
-    ''' Replaces the entry with the same ID in place, so list order is kept. The screen is refreshed
-    ''' even when no entry matched. Always returns True.
+    ''' Replaces the entry with the same ID in place, so list order is kept, with a copy, so later
+    ''' edits leave the kept entry as it was. The screen is refreshed even when no entry matched.
+    ''' Always returns True.
     ''' </summary>
     Public Function 安藤里道実行(ByRef 引安藤 As 安藤里道構造体) As Boolean
         '安藤里道命令
         For xIdx As Integer = 0 To ノード実体リスト.Count - 1
             If ノード実体リスト(xIdx).ノードID = 引安藤.ノード.ノードID Then
-                ノード実体リスト(xIdx) = 引安藤.ノード
+                ノード実体リスト(xIdx) = 拡張.深コピ(Of ノードクラス)(引安藤.ノード)
             End If
         Next
         Me.参画面.安藤里道実行_表処理(引安藤.ノード.ノードID)
