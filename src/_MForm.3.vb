@@ -411,12 +411,12 @@ Partial Public Class _MForm
     End Sub
 
 
-    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem4_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem4.Click
         プラ親父.ポプリ設定.画面表示_階層パネル表示数_左 = 3
         画面更新_上位ノード表示()
     End Sub
 
-    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs)
+    Private Sub ToolStripMenuItem3_Click(sender As Object, e As EventArgs) Handles ToolStripMenuItem3.Click
         プラ親父.ポプリ設定.画面表示_階層パネル表示数_左 = 4
         画面更新_上位ノード表示()
     End Sub
