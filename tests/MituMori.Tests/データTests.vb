@@ -95,7 +95,7 @@ Public Class データTests
             Assert.Equal(3, 画面.DGV.CurrentCell.RowIndex)
             検索.Close()
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -116,7 +116,7 @@ Public Class データTests
             Assert.Equal("鋼製型枠", 画面.DGV(11, 3).Value)
             置換.Close()
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -135,7 +135,7 @@ Public Class データTests
             Assert.Equal("5行", ふせん.LV1.Items(0).SubItems(1).Text)
             ふせん.Close()
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -150,7 +150,7 @@ Public Class データTests
             Assert.Equal(0, 検索.LV1.Items.Count)
             検索.Close()
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -169,7 +169,7 @@ Public Class データTests
             Assert.Equal("2,700", 画面.DGV(16, 3).FormattedValue)
             Assert.Equal(2700L, 画面.DGV.参現在ノード._ノード合計_フル計算ではない(0, 親父(画面)))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -189,7 +189,7 @@ Public Class データTests
             Assert.Equal({"数値ではありません", "変換比率は1～10000％になるようにしてください"}, 答えたダイアログ)
             Assert.Equal("3,000", 画面.DGV(16, 3).FormattedValue)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -216,7 +216,7 @@ Public Class データTests
                 Assert.Equal(場合.Item3, 行.FindIndex(Function(r) r.パブ行属性 = 行属性.L合計))
             Next
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -238,7 +238,7 @@ Public Class データTests
             ダイアログに答える(Sub() 画面.DGV.表コマンド_セル貼り付け(4), DialogResult.Yes)
             Assert.Equal("型枠", 画面.DGV.参現在ノード.行要素リスト(3)._名称)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Public Class データTests
                 End Sub)
             Assert.Equal("3,000", 画面.DGV(21, 3).FormattedValue)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 

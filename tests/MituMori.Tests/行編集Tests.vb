@@ -73,7 +73,7 @@ Public Class 行編集Tests
             Assert.Equal("鉄筋", 名称(画面, 3))
             Assert.False(画面.やり直しボタン1.Enabled)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -89,7 +89,7 @@ Public Class 行編集Tests
             画面.元に戻すボタン1.PerformClick()
             Assert.Equal("鉄筋", 名称(画面, 2))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -111,7 +111,7 @@ Public Class 行編集Tests
             Assert.Equal(行属性.G親行, 属性(画面, 2))
             Assert.Equal("基礎工事", 名称(画面, 2))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -127,7 +127,7 @@ Public Class 行編集Tests
             キー(画面, Keys.Control Or Keys.Z)
             Assert.Equal("鉄筋", 名称(画面, 2))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -148,7 +148,7 @@ Public Class 行編集Tests
             キー(画面, Keys.Control Or Keys.Z)
             Assert.Equal({"鉄筋", "型枠", ""}, {名称(画面, 2), 名称(画面, 3), 名称(画面, 4)})
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -168,7 +168,7 @@ Public Class 行編集Tests
             キー(画面, Keys.Control Or Keys.Z)
             Assert.Equal("", 名称(画面, 5))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -196,7 +196,7 @@ Public Class 行編集Tests
             ' The paste starts the undo history afresh.
             Assert.False(画面.元に戻すボタン1.Enabled)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -214,7 +214,7 @@ Public Class 行編集Tests
             行リスト = 画面.DGV.参現在ノード.行要素リスト
             Assert.False(行リスト(3).上と結合する Or 行リスト(3).下と結合する)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -235,7 +235,7 @@ Public Class 行編集Tests
             Assert.Equal(行属性.B空白行, 属性(画面, 4))
             Assert.Equal(行属性.H代価行, 属性(画面, 3))
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -255,7 +255,7 @@ Public Class 行編集Tests
             Assert.Equal({False, False, True}, {画面.CMS編集.Visible, 画面.CMS行.Visible, 画面.CMS属性.Visible})
             画面.CMS属性.Close()
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -269,7 +269,7 @@ Public Class 行編集Tests
             Assert.Equal(1, 画面.DGV.SelectedCells.Count)
             Assert.True(画面.DGV.CurrentCell.Selected)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 

@@ -40,7 +40,7 @@ Public Class 表示Tests
             Assert.Equal(子ID, 画面.DGV.指定行要素_行指定(5).子明細ID)
             Assert.Equal("3,000", 画面.DGV(16, 5).FormattedValue)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -51,7 +51,7 @@ Public Class 表示Tests
             画面.BTN上位.PerformClick()
             Assert.Equal(0, 画面.DGV.現在ノードID)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -72,7 +72,7 @@ Public Class 表示Tests
 
             Assert.Equal(一つ目, 画面.DGV.現在ノードID)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -88,7 +88,7 @@ Public Class 表示Tests
             キー(画面, Keys.PageDown)
             Assert.StartsWith("2/", 画面.消TB頁数.Text)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -107,7 +107,7 @@ Public Class 表示Tests
             画面.再計算ToolStripMenuItem.PerformClick()
             Assert.Equal("1,000", 画面.DGV(16, 5).FormattedValue)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -129,7 +129,7 @@ Public Class 表示Tests
                 Assert.Equal(場合.Item3 > 0, 画面.ノードリスト右.Visible)
             Next
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -141,7 +141,7 @@ Public Class 表示Tests
             Assert.True(画面.CMS階層.Visible)
             画面.CMS階層.Close()
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -165,7 +165,7 @@ Public Class 表示Tests
             Assert.Equal(0, 設定.画面設定_予算金額も表示する)
             Assert.False(画面.消TB予算値.Checked)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
@@ -188,7 +188,7 @@ Public Class 表示Tests
             Assert.Equal(14.0F, 親父(画面).アプリ設定.フォント_文字サイズ_画面)
             Assert.Equal(14.0F, 画面.DGV.DefaultCellStyle.Font.Size)
         Finally
-            画面.Close()
+            閉じる(画面)
         End Try
     End Sub
 
