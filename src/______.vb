@@ -2187,8 +2187,8 @@ Public Class ノードクラス
     End Function
 #Region "新子表示設定"
     ''' <summary>
-    ''' Parent and cost rows get "別" when _子明細出力設定 is -1. They show ▼ when a child sheet exists and
-    ''' ▽ when not.
+    ''' Parent and cost rows get "別" when their child detail is output separately (別紙明細). They show
+    ''' ▼ when a child sheet exists and ▽ when not.
     ''' </summary>
     Public ReadOnly Property 行属性文字(ByVal 仮行 As Integer, ByVal 引親父 As 親父クラス) As String
         Get

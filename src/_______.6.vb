@@ -545,6 +545,7 @@ Partial Public Class _表画面クラス
             .Font = Me.参親父.アプリ設定.フォント_画面_選択後文字
             .Alignment = DataGridViewContentAlignment.BottomLeft
             .WrapMode = DataGridViewTriState.True
+            .ForeColor = Color.Black
             .SelectionBackColor = Color.PowderBlue
             .SelectionForeColor = Color.Black
         End With

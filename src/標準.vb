@@ -225,14 +225,15 @@ Public Module 標準
     End Function
 
     ''' <summary>
-    ''' Splits the text at its first line break into an upper and a lower line.
+    ''' Splits the text at its first line break into an upper and a lower line. A single line is
+    ''' the lower line, as cells are filled from the bottom.
     ''' </summary>
     Public Sub セット上下文字列(ByVal 文字 As String, ByRef 上 As String, ByRef 下 As String)
         Dim 二行 As String = 文字列_最初の改行だけ残した文字列(文字)
         Dim 位置 As Integer = 二行.IndexOf(vbCrLf)
         If 位置 < 0 Then
-            上 = 二行
-            下 = ""
+            上 = ""
+            下 = 二行
         Else
             上 = 二行.Substring(0, 位置)
             下 = 二行.Substring(位置 + 2)

@@ -38,8 +38,15 @@ Public Module テスト用
 
     ''' <summary>
     ''' The main window, started as Program.Main starts it; the first-run checklist is closed.
+    ''' Unless 設定を残す, the saved default and behaviour settings of earlier tests are removed
+    ''' first, so the window starts as on a new machine.
     ''' </summary>
-    Public Function メイン画面を開く() As _MForm
+    Public Function メイン画面を開く(Optional 設定を残す As Boolean = False) As _MForm
+        If Not 設定を残す Then
+            For Each パス As String In {宣言.パス_ファイル_自動保存ファイルパス_ポプリ設定(), 宣言.パス_ファイルパス_デフォルトアプリ設定(), 宣言.パス_ファイルファイルパス_デフォルト表紙設定()}
+                IO.File.Delete(パス)
+            Next
+        End If
         Dim 画面 As _MForm = Nothing
         ダイアログに答える(
             Sub()

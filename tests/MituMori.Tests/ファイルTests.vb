@@ -26,7 +26,7 @@ Public Class ファイルTests
     <Fact>
     Public Sub 保存した見積りは起動時と最近使ったファイルから同じ行で開く()
         Dim パス As String = 見積書パス("Mitsumori保存.EBS")
-        Dim 画面 As _MForm = メイン画面を開く()
+        Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             行を入力(画面, 親父(画面).指定ノード(0), 3, "型枠", "2", "1500")
             親父(画面).現在フォルダフルパス = Path.GetDirectoryName(パス) & Path.DirectorySeparatorChar
@@ -40,7 +40,7 @@ Public Class ファイルTests
 
         Program.起動時ファイルパス = パス
         Try
-            画面 = メイン画面を開く()
+            画面 = メイン画面を開く(設定を残す:=True)
         Finally
             Program.起動時ファイルパス = ""
         End Try
@@ -54,7 +54,7 @@ Public Class ファイルTests
             画面.Close()
         End Try
 
-        画面 = メイン画面を開く()
+        画面 = メイン画面を開く(設定を残す:=True)
         Try
             Assert.Equal("", 親父(画面).指定ノード(0).行要素リスト(3)._名称)
             画面.ボタン開く5履歴.DropDownItems(0).PerformClick()
@@ -137,7 +137,7 @@ Public Class ファイルTests
     <Fact>
     Public Sub 子明細はファイルに保存し取込みと子明細モードで開ける()
         Dim パス As String = Path.Combine(パス_フォルダ_マイドキュ内_子明細保存先(), "基礎.ECS")
-        Dim 画面 As _MForm = メイン画面を開く()
+        Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             Dim 親 As 親父クラス = 親父(画面)
             Dim 上 As ノードクラス = 親.指定ノード(0)
@@ -165,7 +165,7 @@ Public Class ファイルTests
             ダイアログに答える(Sub() 画面.Close(), DialogResult.No)
         End Try
 
-        画面 = メイン画面を開く()
+        画面 = メイン画面を開く(設定を残す:=True)
         Try
             Assert.False(画面.ボタン保存3子明細上書保存.Enabled)
             Assert.True(画面.ファイルコマンド_指定ファイルパスを拡張子別に処理(パス))
@@ -190,7 +190,7 @@ Public Class ファイルTests
     ''' </summary>
     <Fact>
     Public Sub 規定の帳票設定と動作設定は次の起動で戻る()
-        Dim 画面 As _MForm = メイン画面を開く()
+        Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             親父(画面).アプリ設定.帳票設定_画面_名称幅 = 300
             ダイアログに答える(Sub() 画面.現在の帳票レイアウトを規定値にするToolStripMenuItem.PerformClick(), DialogResult.Yes, DialogResult.OK)
@@ -201,7 +201,7 @@ Public Class ファイルTests
             画面.Close()
         End Try
 
-        画面 = メイン画面を開く()
+        画面 = メイン画面を開く(設定を残す:=True)
         Try
             Assert.Equal(300, 親父(画面).アプリ設定.帳票設定_画面_名称幅)
             Assert.Equal(30, 親父(画面).ポプリ設定.動作設定_自動保存間隔)

@@ -49,7 +49,7 @@ Public Class 設定Tests
     <Fact>
     Public Sub その他の設定の変更は保存され次の起動でも読まれる()
         Dim 元 = 設定ファイル()
-        Dim 画面 As _MForm = メイン画面を開く()
+        Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             画面で操作(Of その他設定フォーム)(Sub() 画面.ToolStripMenuItem2.PerformClick(),
                 Sub(f)
@@ -61,7 +61,7 @@ Public Class 設定Tests
             Assert.False(親父(画面).ポプリ設定.動作設定_IME自動切替します)
             閉じる(画面)
 
-            画面 = メイン画面を開く()
+            画面 = メイン画面を開く(設定を残す:=True)
             Dim 設定 As ポプリ動作設定クラス = 親父(画面).ポプリ設定
             Assert.False(設定.動作設定_IME自動切替します)
             Assert.Equal(四則演算.切り捨て, 設定.計算設定_丸め方法)
@@ -84,7 +84,7 @@ Public Class 設定Tests
     <Fact>
     Public Sub ふせんの文字設定でふせんメニューの文字が変わり次の起動でも出る()
         Dim 元 = 設定ファイル()
-        Dim 画面 As _MForm = メイン画面を開く()
+        Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             Assert.Equal("保留", 画面.Fメモ2.Text)
             画面で操作(Of 文字列リスト編集フォーム)(Sub() 画面.ふせんの文字設定ToolStripMenuItem.PerformClick(),
@@ -97,7 +97,7 @@ Public Class 設定Tests
             Assert.Equal("値引交渉", 画面.Fメモ3.Text)
             閉じる(画面)
 
-            画面 = メイン画面を開く()
+            画面 = メイン画面を開く(設定を残す:=True)
             Assert.Equal("値引交渉", 画面.Fメモ3.Text)
         Finally
             閉じる(画面)
@@ -183,7 +183,7 @@ Public Class 設定Tests
     <Fact>
     Public Sub ユーザー情報は入力した名前とメールを保存しコードと開始日はそのまま()
         Dim 元 = 設定ファイル()
-        Dim 画面 As _MForm = メイン画面を開く()
+        Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             Dim 開始日 As Date = 画面.脳テスト.使用開始日
             画面で操作(Of ユーザー情報フォーム)(Sub() 画面.ユーザー登録ボタン.PerformClick(),
@@ -194,7 +194,7 @@ Public Class 設定Tests
                 End Sub)
             閉じる(画面)
 
-            画面 = メイン画面を開く()
+            画面 = メイン画面を開く(設定を残す:=True)
             Assert.Equal("山田太郎", 画面.脳テスト.使用者)
             Assert.Equal("yamada@example.jp", 画面.脳テスト.メルアド)
             Assert.Equal(-1, 画面.脳テスト.CODE)

@@ -22,13 +22,13 @@ Public Class 起動Tests
         Dim 仮親父 As New 親父クラス With {.アプリ設定 = 帳票}
         Assert.True(New FSOクラス().現在ファイル保存_帳票設定(仮親父, 宣言.パス_ファイルパス_デフォルトアプリ設定()))
 
-        Dim 画面 As _MForm = メイン画面を開く()
+        Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         閉じる(画面)
         Assert.Equal("小計テスト", 親父(画面).アプリ設定.デフォ文字列_小計)
         Assert.False(親父(画面).ポプリ設定.初回起動です)
 
         Dim 件数 As Integer = 答えたダイアログ.Count
-        画面 = メイン画面を開く()
+        画面 = メイン画面を開く(設定を残す:=True)
         閉じる(画面)
         Assert.Equal(件数, 答えたダイアログ.Count)
     End Sub
