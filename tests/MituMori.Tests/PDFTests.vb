@@ -4,12 +4,6 @@
 ''' </summary>
 Public Class PDFTests
 
-    Private Shared Sub 行を入力(親父 As 親父クラス, ノード As ノードクラス, 行 As Integer, 名称 As String, 数量 As String, 単価 As String)
-        ノード.セルデータ更新_手入力でセル変更(行, 11, 名称, 親父)
-        ノード.セルデータ更新_手入力でセル変更(行, 親父._数量列0, 数量, 親父)
-        ノード.セルデータ更新_手入力でセル変更(行, 15, 単価, 親父)
-    End Sub
-
     ''' <summary>
     ''' A child-detail row 名称 in row 行 of the top sheet; its child sheet gets one row 行名.
     ''' </summary>

@@ -74,6 +74,24 @@ Public Module テスト用
     End Function
 
     ''' <summary>
+    ''' Types a text into a cell of the grid as the user does: a key, then the cell's new value.
+    ''' </summary>
+    Public Sub セルに入力(画面 As _MForm, 列 As Integer, 行 As Integer, 文字 As String)
+        画面.DGV.CurrentCell = 画面.DGV(列, 行)
+        キー(画面, Keys.D1)
+        画面.DGV.CurrentCell.Value = 文字
+    End Sub
+
+    ''' <summary>
+    ''' A detail row (name, quantity, unit price) typed into a sheet of the model.
+    ''' </summary>
+    Public Sub 行を入力(親父 As 親父クラス, ノード As ノードクラス, 行 As Integer, 名称 As String, 数量 As String, 単価 As String)
+        ノード.セルデータ更新_手入力でセル変更(行, 11, 名称, 親父)
+        ノード.セルデータ更新_手入力でセル変更(行, 親父._数量列0, 数量, 親父)
+        ノード.セルデータ更新_手入力でセル変更(行, 15, 単価, 親父)
+    End Sub
+
+    ''' <summary>
     ''' A key pressed in the grid, as the grid's KeyDown handler sees it.
     ''' </summary>
     Public Sub キー(画面 As _MForm, キー As Keys)

@@ -5,21 +5,12 @@
 Public Class データTests
 
     ''' <summary>
-    ''' Types a text into a cell of the grid as the user does: a key, then the cell's new value.
-    ''' </summary>
-    Private Shared Sub 入力(画面 As _MForm, 列 As Integer, 行 As Integer, 文字 As String)
-        画面.DGV.CurrentCell = 画面.DGV(列, 行)
-        キー(画面, Keys.D1)
-        画面.DGV.CurrentCell.Value = 文字
-    End Sub
-
-    ''' <summary>
     ''' Types a detail row (name, quantity, unit price) into the shown sheet.
     ''' </summary>
     Private Shared Sub 明細を入力(画面 As _MForm, 行 As Integer, 名称 As String, 数量 As String, 単価 As String)
-        入力(画面, 11, 行, 名称)
-        入力(画面, 親父(画面)._数量列0, 行, 数量)
-        入力(画面, 15, 行, 単価)
+        セルに入力(画面, 11, 行, 名称)
+        セルに入力(画面, 親父(画面)._数量列0, 行, 数量)
+        セルに入力(画面, 15, 行, 単価)
     End Sub
 
     ''' <summary>
@@ -66,7 +57,7 @@ Public Class データTests
     ''' again; returns the child's node ID.
     ''' </summary>
     Private Shared Function 子明細に型枠を入力(画面 As _MForm) As Integer
-        入力(画面, 11, 5, "基礎工事")
+        セルに入力(画面, 11, 5, "基礎工事")
         画面.DGV.CurrentCell = 画面.DGV(11, 5)
         画面.DGV.行コマンド_属性変更(行属性.G親行)
         画面.DGV.CurrentCell = 画面.DGV(11, 5)

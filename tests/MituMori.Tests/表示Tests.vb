@@ -14,15 +14,6 @@ Public Class 表示Tests
         キー(画面, Keys.Control Or Keys.Down)
     End Sub
 
-    ''' <summary>
-    ''' Types a text into a cell of the grid as the user does: a key, then the cell's new value.
-    ''' </summary>
-    Private Shared Sub 入力(画面 As _MForm, 列 As Integer, 行 As Integer, 文字 As String)
-        画面.DGV.CurrentCell = 画面.DGV(列, 行)
-        キー(画面, Keys.D1)
-        画面.DGV.CurrentCell.Value = 文字
-    End Sub
-
     <Fact>
     Public Sub 子明細に下りて入力し上に戻ると親行に子明細の合計が出る()
         Dim 画面 As _MForm = メイン画面を開く()
@@ -30,9 +21,9 @@ Public Class 表示Tests
             子明細に下りる(画面, 5)
             Dim 子ID As Integer = 画面.DGV.現在ノードID
             Assert.NotEqual(0, 子ID)
-            入力(画面, 11, 3, "型枠")
-            入力(画面, 親父(画面)._数量列0, 3, "2")
-            入力(画面, 15, 3, "1500")
+            セルに入力(画面, 11, 3, "型枠")
+            セルに入力(画面, 親父(画面)._数量列0, 3, "2")
+            セルに入力(画面, 15, 3, "1500")
 
             キー(画面, Keys.Control Or Keys.Up)
 

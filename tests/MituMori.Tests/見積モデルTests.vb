@@ -3,13 +3,6 @@
 ''' </summary>
 Public Class 見積モデルTests
 
-    Private Shared Function 行を入力(親父 As 親父クラス, ノード As ノードクラス, 行 As Integer, 名称 As String, 数量 As String, 単価 As String) As ノードクラス
-        ノード.セルデータ更新_手入力でセル変更(行, 11, 名称, 親父)
-        ノード.セルデータ更新_手入力でセル変更(行, 親父._数量列0, 数量, 親父)
-        ノード.セルデータ更新_手入力でセル変更(行, 15, 単価, 親父)
-        Return ノード
-    End Function
-
     <Fact>
     Public Sub 入力した行の金額と合計が計算される()
         Dim 親父 As New 親父クラス
