@@ -64,6 +64,9 @@ Partial Public Class _MForm
         ノードタブ上.セット親父(プラ親父)
         ノードタブ下.セット親父(プラ親父)
 
+        ' The sheets' totals are not saved with the file, so they are worked out before the first show.
+        プラ親父.起動時処理合計フル更新(0)
+        プラ親父.起動時処理合計フル更新(1)
         DGV.ノード開閉_ノード切替スイッチ_ID指定(0, True)
         Me.Text = プラ親父.ファイル名拡張子なし
         画面更新_設定変更やファイル変更時_各種ボタン表示更新()

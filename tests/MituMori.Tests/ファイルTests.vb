@@ -66,6 +66,32 @@ Public Class ファイルTests
     End Sub
 
     ''' <summary>
+    ''' A child-detail row shows its child sheet's total when the file is opened again.
+    ''' </summary>
+    <Fact>
+    Public Sub 開いた見積りの子明細行に子明細の合計が出る()
+        Dim 保存 As New 親父クラス
+        Dim 上 As ノードクラス = 保存.指定ノード(0)
+        上.再配置_行数整理(保存)
+        上.属性セット_ビューから(3, 行属性.G親行, 保存)
+        上.はじめて親行を開くときノード追加(上.行要素リスト(3), 保存)
+        テスト用.行を入力(保存, 保存.指定ノード(上.行要素リスト(3).子明細ID), 3, "鉄筋", "3", "1000")
+        保存.現在フォルダフルパス = Path.GetDirectoryName(見積書パス("子明細つき.EBS"))
+        保存.現在ファイル名 = "子明細つき.EBS"
+        Assert.True(New FSOクラス().現在ファイル保存_親父だけ(保存))
+
+        Program.起動時ファイルパス = 見積書パス("子明細つき.EBS")
+        Dim 画面 As _MForm = Nothing
+        Try
+            画面 = メイン画面を開く()
+            Assert.Equal("3,000", 画面.DGV(16, 3).Value)
+        Finally
+            Program.起動時ファイルパス = ""
+            If 画面 IsNot Nothing Then 閉じる(画面)
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' A file that is not an estimate, a missing file and an unknown extension are each refused
     ''' with a message, and the rows on screen stay.
     ''' </summary>
