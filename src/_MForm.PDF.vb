@@ -16,21 +16,11 @@ Partial Public Class _MForm
     End Sub
 
     ''' <summary>
-    ''' Writes the PDF into the PDF folder (made when missing) and opens it with the system's viewer.
+    ''' Writes the PDF into the PDF folder and opens it with the system's viewer.
     ''' </summary>
     Sub コマンド_PDF出力()
-        Dim パス As String = 宣言.パス_ファイル_PDF保存先タイムリーファイルパス(プラ親父)
-        System.IO.Directory.CreateDirectory(System.IO.Path.GetDirectoryName(パス))
-        If Not 帳票PDF出力クラス.PDF作成(プラ親父, DGV.現在ノードID, パス) Then
-            画面更新_コマンド文字更新("PDF出力を中止しました")
-            Exit Sub
-        End If
-        画面更新_コマンド文字更新("PDFを出力しました")
-        Try
-            Process.Start(パス)
-        Catch ex As Exception
-            MsgBox("PDFを開くアプリケーションがみつかりません" & vbCrLf & パス)
-        End Try
+        画面更新_コマンド文字更新("PDF出力")
+        出力ファイル作成(宣言.パス_ファイル_PDF保存先タイムリーファイルパス(プラ親父), Function(パス) 帳票PDF出力クラス.PDF作成(プラ親父, DGV.現在ノードID, パス))
     End Sub
 #End Region
 

@@ -43,47 +43,56 @@ Public Class 帳票エクセル出力クラス
                 解除列.AddRange(Enumerable.Range(10, 13))
         End Select
 
-        For 順 As Integer = 0 To ノード順リスト.Count - 1
-            Dim ノード As ノードクラス = ノード順リスト(順)
-            Dim シート名 As String = 標準.文字列取得_パス禁止文字置換((順 + 1) & " " & ノード._タイトル名称).Replace("[", "_").Replace("]", "_")
-            シート名 = Left(シート名, 31).Trim()
-            Dim シート As IXLWorksheet
-            If ひな形シート Is Nothing Then
-                シート = ブック.AddWorksheet(シート名)
-                For 列 As Integer = 10 To 最終列
-                    シート.Cell(1, 列 - 7).SetValue(引親父.アプリ設定(引親父.列番号_から_列種別取得(列)))
-                Next
-            Else
-                シート = ひな形シート.CopyTo(シート名)
-            End If
+        Using プログレ As New _プログレスフォーム
+            プログレ.PB下.Maximum = ノード順リスト.Count
+            プログレ.Show()
+            For 順 As Integer = 0 To ノード順リスト.Count - 1
+                Dim ノード As ノードクラス = ノード順リスト(順)
+                ' The workbook is saved only once every sheet is done, so a cancel leaves nothing behind.
+                プログレ.LB1.Text = "エクセル作成中　" & (順 + 1) & " / " & ノード順リスト.Count & vbCrLf & ノード._タイトル名称
+                Application.DoEvents()
+                If モジュール宣言用_処理中断 Then Return False
+                Dim シート名 As String = 標準.文字列取得_パス禁止文字置換((順 + 1) & " " & ノード._タイトル名称).Replace("[", "_").Replace("]", "_")
+                シート名 = Left(シート名, 31).Trim()
+                Dim シート As IXLWorksheet
+                If ひな形シート Is Nothing Then
+                    シート = ブック.AddWorksheet(シート名)
+                    For 列 As Integer = 10 To 最終列
+                        シート.Cell(1, 列 - 7).SetValue(引親父.アプリ設定(引親父.列番号_から_列種別取得(列)))
+                    Next
+                Else
+                    シート = ひな形シート.CopyTo(シート名)
+                End If
 
-            For 行 As Integer = 0 To ノード.最大行idx
-                For 列 As Integer = 10 To 最終列
-                    If 抜く列.Contains(列) Then Continue For
-                    Dim セル As IXLCell = シート.Cell(行 + 2, 列 - 7)
-                    Dim 文字 As String = ノード._文字列表示用_セル指定_PDFと画面用(列, 行, 引親父, False)
-                    If 文字 = "" Then Continue For
-                    Dim 数値 As Decimal
-                    Select Case 列
-                        Case 15, 16, 20, 21, 引親父._数量列0, 引親父._数量列1
-                            If Decimal.TryParse(文字, Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, 数値) Then
-                                セル.SetValue(数値)
-                                If 列 = 16 OrElse 列 = 21 Then セル.Style.NumberFormat.Format = "#,##0"
-                                Continue For
-                            End If
-                    End Select
-                    セル.SetValue(文字)
+                For 行 As Integer = 0 To ノード.最大行idx
+                    For 列 As Integer = 10 To 最終列
+                        If 抜く列.Contains(列) Then Continue For
+                        Dim セル As IXLCell = シート.Cell(行 + 2, 列 - 7)
+                        Dim 文字 As String = ノード._文字列表示用_セル指定_PDFと画面用(列, 行, 引親父, False)
+                        If 文字 = "" Then Continue For
+                        Dim 数値 As Decimal
+                        Select Case 列
+                            Case 15, 16, 20, 21, 引親父._数量列0, 引親父._数量列1
+                                If Decimal.TryParse(文字, Globalization.NumberStyles.Number, Globalization.CultureInfo.InvariantCulture, 数値) Then
+                                    セル.SetValue(数値)
+                                    If 列 = 16 OrElse 列 = 21 Then セル.Style.NumberFormat.Format = "#,##0"
+                                    Continue For
+                                End If
+                        End Select
+                        セル.SetValue(文字)
+                    Next
+                    For Each 列 As Integer In 解除列
+                        If 列 > 最終列 Then Continue For
+                        シート.Cell(行 + 2, 列 - 7).Style.Protection.SetLocked(False)
+                        If 設定.出力設定_エクセル保護解除着色する = エクセルシート保護.選択ロック解除範囲を着色 Then
+                            シート.Cell(行 + 2, 列 - 7).Style.Fill.SetBackgroundColor(XLColor.LightYellow)
+                        End If
+                    Next
                 Next
-                For Each 列 As Integer In 解除列
-                    If 列 > 最終列 Then Continue For
-                    シート.Cell(行 + 2, 列 - 7).Style.Protection.SetLocked(False)
-                    If 設定.出力設定_エクセル保護解除着色する = エクセルシート保護.選択ロック解除範囲を着色 Then
-                        シート.Cell(行 + 2, 列 - 7).Style.Fill.SetBackgroundColor(XLColor.LightYellow)
-                    End If
-                Next
+                If 設定.出力設定_エクセル保護する <> エクセルシート保護.シート保護しない Then シート.Protect()
+                プログレ.PB下.Value = 順 + 1
             Next
-            If 設定.出力設定_エクセル保護する <> エクセルシート保護.シート保護しない Then シート.Protect()
-        Next
+        End Using
         If ひな形シート IsNot Nothing Then ひな形シート.Delete()
 
         ブック.SaveAs(パス)

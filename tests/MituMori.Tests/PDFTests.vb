@@ -63,7 +63,7 @@ Public Class PDFTests
             ダイアログに答える(Sub() 画面.PDF出力ToolStripMenuItem.PerformClick(), DialogResult.OK)
             Environment.SetEnvironmentVariable("PATH", PATH)
 
-            Assert.Contains("PDFを開くアプリケーションがみつかりません", 答えたダイアログ.Last())
+            Assert.Contains("開くことができませんでした", 答えたダイアログ.Last())
             Dim パス As String = IO.Directory.GetFiles(宣言.パス_フォルダ_マイドキュ内PDF保存先(), "*.PDF").Single()
             Dim 文字 As String = PDFの文字(パス)
             Assert.Contains("本館工事", 文字)
