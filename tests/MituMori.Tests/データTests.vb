@@ -13,41 +13,6 @@ Public Class データTests
         セルに入力(画面, 15, 行, 単価)
     End Sub
 
-    ''' <summary>
-    ''' Runs 開く; when its modal dialog of type T is the only one shown, 操作 runs on it from the
-    ''' dialog's own loop,
-    ''' and every other modal dialog (the confirmations) is answered Yes and its text kept in
-    ''' 答えたダイアログ.
-    ''' </summary>
-    Private Shared Sub ダイアログを操作(Of T As Form)(開く As Action, 操作 As Action(Of T))
-        Dim 操作済み As Boolean = False
-        Dim タイマー As New Timer With {.Interval = 50}
-        AddHandler タイマー.Tick,
-            Sub()
-                Dim 窓たち = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Modal AndAlso f.Visible).ToList()
-                For Each 窓 As Form In 窓たち.Where(Function(f) Not TypeOf f Is T)
-                    Dim 本文 = 窓.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    答えたダイアログ.Add(If(本文 Is Nothing, 窓.Text, 本文.GetValue(窓)))
-                    窓.DialogResult = DialogResult.Yes
-                Next
-                Dim 相手 As T = 窓たち.OfType(Of T).SingleOrDefault()
-                If 窓たち.Count = 1 AndAlso 相手 IsNot Nothing AndAlso Not 操作済み Then
-                    操作済み = True
-                    相手.BeginInvoke(Sub()
-                                       操作(相手)
-                                       If Not 相手.IsDisposed Then 相手.Close()
-                                   End Sub)
-                End If
-            End Sub
-        タイマー.Start()
-        Try
-            開く()
-        Finally
-            タイマー.Dispose()
-        End Try
-        Assert.True(操作済み)
-    End Sub
-
     Private Shared Function 検索フォーム() As 検索フォームクラス
         Return Application.OpenForms.OfType(Of 検索フォームクラス).Single()
     End Function

@@ -5,31 +5,6 @@
 Public Class 設定Tests
 
     ''' <summary>
-    ''' Runs 操作; the first modal dialog of type T it opens is handed to 手 (which closes it).
-    ''' </summary>
-    Private Shared Sub 画面で操作(Of T As Form)(操作 As Action, 手 As Action(Of T))
-        Dim 済み As Boolean = False
-        Dim タイマー As New Timer With {.Interval = 50}
-        AddHandler タイマー.Tick,
-            Sub()
-                For Each 画面 As Form In Application.OpenForms.Cast(Of Form).ToList()
-                    If Not 済み AndAlso TypeOf 画面 Is T AndAlso 画面.Modal AndAlso 画面.Visible Then
-                        済み = True
-                        手(DirectCast(画面, T))
-                    End If
-                Next
-            End Sub
-        タイマー.Start()
-        Try
-            操作()
-        Finally
-            タイマー.Stop()
-            タイマー.Dispose()
-        End Try
-        Assert.True(済み)
-    End Sub
-
-    ''' <summary>
     ''' The saved files as they were before the test, so that the test leaves them so.
     ''' </summary>
     Private Shared Function 設定ファイル() As Dictionary(Of String, Byte())
@@ -51,7 +26,7 @@ Public Class 設定Tests
         Dim 元 = 設定ファイル()
         Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
-            画面で操作(Of その他設定フォーム)(Sub() 画面.ToolStripMenuItem2.PerformClick(),
+            ダイアログを操作(Of その他設定フォーム)(Sub() 画面.ToolStripMenuItem2.PerformClick(),
                 Sub(f)
                     f.ChIME自動切替.Checked = False
                     f.Cb丸め方法.SelectedIndex = 四則演算.切り捨て
@@ -69,7 +44,7 @@ Public Class 設定Tests
             Assert.True(設定.バックアップする_起動時)
 
             ' Cancel keeps the settings as they were.
-            画面で操作(Of その他設定フォーム)(Sub() 画面.ToolStripMenuItem2.PerformClick(),
+            ダイアログを操作(Of その他設定フォーム)(Sub() 画面.ToolStripMenuItem2.PerformClick(),
                 Sub(f)
                     f.ChIME自動切替.Checked = True
                     f.DialogResult = DialogResult.Cancel
@@ -87,7 +62,7 @@ Public Class 設定Tests
         Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             Assert.Equal("保留", 画面.Fメモ2.Text)
-            画面で操作(Of 文字列リスト編集フォーム)(Sub() 画面.ふせんの文字設定ToolStripMenuItem.PerformClick(),
+            ダイアログを操作(Of 文字列リスト編集フォーム)(Sub() 画面.ふせんの文字設定ToolStripMenuItem.PerformClick(),
                 Sub(f)
                     Assert.Equal(8, f.表.RowCount)
                     f.表.Rows(2).Cells(0).Value = "値引交渉"
@@ -111,7 +86,7 @@ Public Class 設定Tests
         Dim 画面 As _MForm = メイン画面を開く()
         Try
             Dim 件数 As Integer = 親父(画面).ポプリ設定.文字列リスト_単位マスター.Count
-            画面で操作(Of 文字列リスト編集フォーム)(Sub() 画面.単価マスターの文字設定ToolStripMenuItem.PerformClick(),
+            ダイアログを操作(Of 文字列リスト編集フォーム)(Sub() 画面.単価マスターの文字設定ToolStripMenuItem.PerformClick(),
                 Sub(f)
                     f.表.Rows(31).Cells(0).Value = "坪"
                     f.DialogResult = DialogResult.OK
@@ -150,7 +125,7 @@ Public Class 設定Tests
             Assert.False(共有メモリ.新セルモード)
             Assert.True(画面.タイプAToolStripMenuItem.Checked)
             Assert.False(画面.タイプBToolStripMenuItem.Checked)
-            画面で操作(Of セルボックスクラス)(Sub() 画面.DGV.BeginEdit(True), Sub(f) f.Close())
+            ダイアログを操作(Of セルボックスクラス)(Sub() 画面.DGV.BeginEdit(True), Sub(f) f.Close())
             Assert.False(画面.DGV.IsCurrentCellInEditMode)
         Finally
             共有メモリ.新セルモード = False
@@ -186,7 +161,7 @@ Public Class 設定Tests
         Dim 画面 As _MForm = メイン画面を開く(設定を残す:=True)
         Try
             Dim 開始日 As Date = 画面.脳テスト.使用開始日
-            画面で操作(Of ユーザー情報フォーム)(Sub() 画面.ユーザー登録ボタン.PerformClick(),
+            ダイアログを操作(Of ユーザー情報フォーム)(Sub() 画面.ユーザー登録ボタン.PerformClick(),
                 Sub(f)
                     f.TB使用者.Text = "山田太郎"
                     f.TBメルアド.Text = "yamada@example.jp"
