@@ -139,23 +139,21 @@ Public Class PDFTests
     Public Sub 処理を中断するとPDFは作られない()
         Dim 画面 = メイン画面を開く()
         Try
-            ' Several sheets, since a timer's click arrives a sheet or two after it is due.
             Dim 親父 As 親父クラス = テスト用.親父(画面)
             For 行 As Integer = 2 To 7
                 子明細を作る(親父, 行, "工事" & 行, "行" & 行, "100")
             Next
             親父.ポプリ設定.出力設定_出力範囲 = 処理範囲.最上位以下全て
             Dim パス As String = 一時パス(".pdf")
-            Dim タイマー As New Timer With {.Interval = 1}
-            AddHandler タイマー.Tick,
-                Sub()
-                    For Each フォーム As _プログレスフォーム In Application.OpenForms.OfType(Of _プログレスフォーム)().ToList()
-                        フォーム.Cancel_Button.PerformClick()
-                    Next
-                End Sub
-            タイマー.Start()
+            ' The click is posted before the output starts, so the output's first pass through its
+            ' messages presses the shown progress form's cancel button.
+            Dim 押す As Action = Nothing
+            押す = Sub()
+                       Dim フォーム = Application.OpenForms.OfType(Of _プログレスフォーム)().FirstOrDefault()
+                       If フォーム Is Nothing Then 画面.BeginInvoke(押す) Else フォーム.Cancel_Button.PerformClick()
+                   End Sub
+            画面.BeginInvoke(押す)
             Dim 結果 As Boolean = 帳票PDF出力クラス.PDF作成(親父, 0, パス)
-            タイマー.Dispose()
 
             Assert.False(結果)
             Assert.False(IO.File.Exists(パス))
