@@ -7,10 +7,7 @@ Imports System.IO
 Public Class ファイルTests
 
     Private Shared Sub 行を入力(画面 As _MForm, ノード As ノードクラス, 行 As Integer, 名称 As String, 数量 As String, 単価 As String)
-        Dim 親 As 親父クラス = 親父(画面)
-        ノード.セルデータ更新_手入力でセル変更(行, 11, 名称, 親)
-        ノード.セルデータ更新_手入力でセル変更(行, 親._数量列0, 数量, 親)
-        ノード.セルデータ更新_手入力でセル変更(行, 15, 単価, 親)
+        テスト用.行を入力(親父(画面), ノード, 行, 名称, 数量, 単価)
         画面.DGV.画面更新_表テキスト()
     End Sub
 
