@@ -71,7 +71,7 @@ Module Program
             Dim バックアップフォルダ = 宣言.パス_フォルダ_マイドキュ内バックアップ()
             ' If the backup folder is missing, nothing opens and no message is shown.
             If 標準.判定_フォルダは存在します(バックアップフォルダ) Then
-                System.Diagnostics.Process.Start(バックアップフォルダ)
+                標準.既定のプログラムで開く(バックアップフォルダ)
             End If
         End If
 

@@ -44,10 +44,10 @@ Partial Public Class _MForm
             '☆子明細モード起動時処理'ver1.0.0.1a
             共有メモリ.現在の子明細パス = ファイルパス
             共有メモリ.子明細モードの子明細ID = プラ親父.指定ノード(0).指定行要素_行指定(2).子明細ID
-            ' Switches the view to the child node just loaded; nothing in this method sets
-            ' 共有メモリ.子明細起動です until after this switch.
-            DGV.ノード開閉_ノード切替スイッチ_ID指定(共有メモリ.子明細モードの子明細ID, False)
+            ' Child mode is set before the switch to the child node just loaded, so the refresh it
+            ' raises keeps the child file's path as the title.
             共有メモリ.子明細起動です = True
+            DGV.ノード開閉_ノード切替スイッチ_ID指定(共有メモリ.子明細モードの子明細ID, False)
             プラ親父.ポプリ設定.最近使ったファイルパス追加(ファイルパス)
             プラ親父.編集されました = False
             画面更新_設定変更やファイル変更時_各種ボタン表示更新()
@@ -540,7 +540,7 @@ Partial Public Class _MForm
 
     Private Sub ToolStripButton11_Click_1(sender As Object, e As EventArgs) Handles ToolStripButton11.Click
         If MsgBox("購入方法を見ますか?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Process.Start("http://www.vendor.example/neobuy.htm")
+            既定のプログラムで開く("http://www.vendor.example/neobuy.htm")
         End If
     End Sub
 
@@ -566,16 +566,16 @@ Partial Public Class _MForm
     Public Sub 工程表開く()
         If MsgBox("日本一の工程表ソフトができました。" & vbCrLf & _
                   "ご紹介のホームページを見ますか?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Process.Start("https://www.amazon.co.jp/Excel%E3%81%9D%E3%81%A3%E3%81%8F%E3%82%8A%E6%9C%AC%E6%A0%BC%E5%B7%A5%E7%A8%8B%E8%A1%A8%E3%82%BD%E3%83%95%E3%83%88%E3%80%90%E5%B7%A5%E7%A8%8B%E3%81%95%E3%82%93%E3%80%91%E6%84%9F%E5%8B%95%E3%83%AC%E3%83%99%E3%83%AB%E3%81%A7%E4%BD%BF%E3%81%84%E3%82%84%E3%81%99%E3%81%84-%E7%84%A1%E6%9C%9F%E9%99%90%E3%83%A9%E3%82%A4%E3%82%BB%E3%83%B3%E3%82%B9%E7%89%88-%EF%BC%91PC%E7%AB%AF%E6%9C%AB%E5%B0%82%E7%94%A8-%E3%80%90%E6%84%9F%E5%8B%95%E3%83%AC%E3%83%99%E3%83%AB%E3%81%A7%E4%BD%BF%E3%81%84%E3%82%84%E3%81%99%E3%81%84%EF%BC%81%E3%80%91/dp/B07X8BL5NW/ref=sr_1_5?__mk_ja_JP=%E3%82%AB%E3%82%BF%E3%82%AB%E3%83%8A&dchild=1&keywords=%E5%B7%A5%E7%A8%8B%E8%A1%A8&qid=1604425375&sr=8-5")
-            Process.Start("http://www.vendor.example/HOTEI.htm")
+            既定のプログラムで開く("https://www.amazon.co.jp/Excel%E3%81%9D%E3%81%A3%E3%81%8F%E3%82%8A%E6%9C%AC%E6%A0%BC%E5%B7%A5%E7%A8%8B%E8%A1%A8%E3%82%BD%E3%83%95%E3%83%88%E3%80%90%E5%B7%A5%E7%A8%8B%E3%81%95%E3%82%93%E3%80%91%E6%84%9F%E5%8B%95%E3%83%AC%E3%83%99%E3%83%AB%E3%81%A7%E4%BD%BF%E3%81%84%E3%82%84%E3%81%99%E3%81%84-%E7%84%A1%E6%9C%9F%E9%99%90%E3%83%A9%E3%82%A4%E3%82%BB%E3%83%B3%E3%82%B9%E7%89%88-%EF%BC%91PC%E7%AB%AF%E6%9C%AB%E5%B0%82%E7%94%A8-%E3%80%90%E6%84%9F%E5%8B%95%E3%83%AC%E3%83%99%E3%83%AB%E3%81%A7%E4%BD%BF%E3%81%84%E3%82%84%E3%81%99%E3%81%84%EF%BC%81%E3%80%91/dp/B07X8BL5NW/ref=sr_1_5?__mk_ja_JP=%E3%82%AB%E3%82%BF%E3%82%AB%E3%83%8A&dchild=1&keywords=%E5%B7%A5%E7%A8%8B%E8%A1%A8&qid=1604425375&sr=8-5")
+            既定のプログラムで開く("http://www.vendor.example/HOTEI.htm")
         End If
     End Sub
 
     Public Sub 工事写真開く()
         If MsgBox("日本一の工事写真ソフトができました。" & vbCrLf & _
                   "ご紹介のホームページを見ますか?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Process.Start("https://www.amazon.co.jp/%E3%83%95%E3%82%A9%E3%83%AB%E3%83%80%E3%81%9D%E3%81%AE%E3%81%BE%E3%81%BE%E5%B7%A5%E4%BA%8B%E5%86%99%E7%9C%9F%E3%82%BD%E3%83%95%E3%83%88%E3%80%90%E5%B7%A5%E4%BA%8B%E5%86%99%E7%9C%9F%E3%82%A8%E3%82%AF%E3%82%B9%E3%83%97%E3%83%AD%E3%83%BC%E3%83%A9%E3%80%91%E8%8B%A5%E6%89%8B%E7%9B%A3%E7%9D%A3%E3%81%AE%E3%80%8C%E3%81%93%E3%82%93%E3%81%AA%E3%82%BD%E3%83%95%E3%83%88%E3%81%8C%E3%81%BB%E3%81%97%E3%81%84%E3%80%8D%E3%82%92%E5%AE%9F%E7%8F%BE%EF%BC%81-%E7%84%A1%E6%9C%9F%E9%99%90%E3%83%A9%E3%82%A4%E3%82%BB%E3%83%B3%E3%82%B9%E3%82%AD%E3%83%BC%E7%89%88-1PC%E7%AB%AF%E6%9C%AB%E7%94%A8/dp/B07XF5K3KR/ref=sr_1_10?__mk_ja_JP=%E3%82%AB%E3%82%BF%E3%82%AB%E3%83%8A&dchild=1&keywords=%E5%B7%A5%E4%BA%8B%E5%86%99%E7%9C%9F&qid=1604425441&sr=8-10")
-            Process.Start("http://www.vendor.example/PictExp.htm")
+            既定のプログラムで開く("https://www.amazon.co.jp/%E3%83%95%E3%82%A9%E3%83%AB%E3%83%80%E3%81%9D%E3%81%AE%E3%81%BE%E3%81%BE%E5%B7%A5%E4%BA%8B%E5%86%99%E7%9C%9F%E3%82%BD%E3%83%95%E3%83%88%E3%80%90%E5%B7%A5%E4%BA%8B%E5%86%99%E7%9C%9F%E3%82%A8%E3%82%AF%E3%82%B9%E3%83%97%E3%83%AD%E3%83%BC%E3%83%A9%E3%80%91%E8%8B%A5%E6%89%8B%E7%9B%A3%E7%9D%A3%E3%81%AE%E3%80%8C%E3%81%93%E3%82%93%E3%81%AA%E3%82%BD%E3%83%95%E3%83%88%E3%81%8C%E3%81%BB%E3%81%97%E3%81%84%E3%80%8D%E3%82%92%E5%AE%9F%E7%8F%BE%EF%BC%81-%E7%84%A1%E6%9C%9F%E9%99%90%E3%83%A9%E3%82%A4%E3%82%BB%E3%83%B3%E3%82%B9%E3%82%AD%E3%83%BC%E7%89%88-1PC%E7%AB%AF%E6%9C%AB%E7%94%A8/dp/B07XF5K3KR/ref=sr_1_10?__mk_ja_JP=%E3%82%AB%E3%82%BF%E3%82%AB%E3%83%8A&dchild=1&keywords=%E5%B7%A5%E4%BA%8B%E5%86%99%E7%9C%9F&qid=1604425441&sr=8-10")
+            既定のプログラムで開く("http://www.vendor.example/PictExp.htm")
         End If
     End Sub
     Private Sub ToolStripButton15_Click(sender As Object, e As EventArgs) Handles ToolStripButton15.Click
@@ -596,7 +596,7 @@ Partial Public Class _MForm
 
     Public Sub 説明書開く()
         If MsgBox("説明書を見ますか?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Process.Start("http://www.vendor.example/DLDATA000/EBIS2.pdf")
+            既定のプログラムで開く("http://www.vendor.example/DLDATA000/EBIS2.pdf")
         End If
     End Sub
     Private Sub 開くToolStripMenuItem_Click_1(sender As Object, e As EventArgs) Handles 開くToolStripMenuItem.Click
@@ -612,7 +612,9 @@ Partial Public Class _MForm
     ''' </summary>
     Private Sub えびす算のフォルダを開くToolStripMenuItem1_Click(sender As Object, e As EventArgs) Handles えびす算のフォルダを開くToolStripMenuItem1.Click
         Dim ふぉるだ As String = パス_フォルダ_マイドキュ内アプリ()
-        Process.Start(ふぉるだ)
+        ' Upper-cased as the paths under it are, so a case-sensitive file system finds the folder
+        ' that holds them.
+        既定のプログラムで開く(ふぉるだ.ToUpper)
     End Sub
 
 #End Region

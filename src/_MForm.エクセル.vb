@@ -38,7 +38,7 @@ Partial Public Class _MForm
         If 作成(パス) = False Then Exit Sub
         画面更新_コマンド文字更新("出力しました " & パス)
         Try
-            System.Diagnostics.Process.Start(If(プラ親父.ポプリ設定.出力設定_フォルダ開く, フォルダ, パス))
+            既定のプログラムで開く(If(プラ親父.ポプリ設定.出力設定_フォルダ開く, フォルダ, パス))
         Catch ex As Exception
             MsgBox("出力しましたが、開くことができませんでした。" & vbCrLf & パス)
         End Try

@@ -87,7 +87,7 @@ Partial Public Class _MForm
     Sub 呼び出しコマンド_エクセルひな形フォルダ()
         Dim フォルダ As String = 宣言.パス_フォルダ_マイドキュ内エクセルひな形フォルダ()
         System.IO.Directory.CreateDirectory(フォルダ)
-        System.Diagnostics.Process.Start(フォルダ)
+        既定のプログラムで開く(フォルダ)
     End Sub
 
     ''' <summary>

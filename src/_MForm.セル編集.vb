@@ -117,7 +117,8 @@ Partial Public Class _MForm
     ''' </summary>
     Private Sub DGV_イベント_単位が右クリックされた() Handles DGV.イベント_単位が右クリックされた
         If IsNothing(プラ単位くん) Then プラ単位くん = New _単位フォーム
-        プラ単位くん.単位を選ぶ(Me, プラ親父.ポプリ設定.文字列リスト_単位マスター, Cursor.Position)
+        プラ単位くん.単位を選ぶ(Me, プラ親父.ポプリ設定.文字列リスト_単位マスター, Cursor.Position,
+                        プラ親父.ポプリ設定.画面設定_単位マスター行高, プラ親父.ポプリ設定.画面設定_単位マスター列幅)
     End Sub
 
     Private Sub プラ単位くん_イベント_単位選択(ByVal 単位 As String) Handles プラ単位くん.イベント_単位選択

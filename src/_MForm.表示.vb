@@ -24,9 +24,16 @@ Partial Public Class _MForm
     ''' A click on a node panel or tab opens that sheet.
     ''' </summary>
     Private Sub ノードパネル_イベント_ノード切替クリック(ByVal 引ノードID As Integer) Handles ノードリスト左左左.イベント_ノード切替クリック,
-        ノードリスト左左.イベント_ノード切替クリック, ノードリスト左.イベント_ノード切替クリック, ノードリスト右.イベント_ノード切替クリック,
-        ノードタブ上.イベント_ノード切替クリック, ノードタブ下.イベント_ノード切替クリック
+        ノードリスト左左.イベント_ノード切替クリック, ノードリスト左.イベント_ノード切替クリック, ノードリスト右.イベント_ノード切替クリック
         DGV.ノード開閉_ノード切替スイッチ_ID指定(引ノードID)
+    End Sub
+
+    ''' <summary>
+    ''' The switch rebuilds the tab strips, so a tab's switch runs once that strip has finished its
+    ''' click.
+    ''' </summary>
+    Private Sub ノードタブ_イベント_ノード切替クリック(ByVal 引ノードID As Integer) Handles ノードタブ上.イベント_ノード切替クリック, ノードタブ下.イベント_ノード切替クリック
+        BeginInvoke(New Action(Of Integer)(AddressOf ノードパネル_イベント_ノード切替クリック), 引ノードID)
     End Sub
 
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click

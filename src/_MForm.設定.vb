@@ -70,7 +70,7 @@ Partial Public Class _MForm
     Private Sub バックアップフォルダを開くToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles バックアップフォルダを開くToolStripMenuItem.Click
         Dim バックアップフォルダ As String = 宣言.パス_フォルダ_マイドキュ内バックアップ()
         標準.FSOフォルダ作成_例外処理後(バックアップフォルダ)
-        System.Diagnostics.Process.Start(バックアップフォルダ)
+        既定のプログラムで開く(バックアップフォルダ)
     End Sub
 #End Region
 
@@ -78,13 +78,13 @@ Partial Public Class _MForm
     Private Sub ご意見お問い合わせToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ご意見お問い合わせToolStripMenuItem.Click
         If MsgBox("ご意見、お問い合わせはホームページからお願いします。" & vbCrLf & _
                   "ホームページを見ますか?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Process.Start("http://www.vendor.example/")
+            既定のプログラムで開く("http://www.vendor.example/")
         End If
     End Sub
 
     Private Sub ホームページToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles ホームページToolStripMenuItem.Click
         If MsgBox("ホームページを見ますか?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Process.Start("http://www.vendor.example/")
+            既定のプログラムで開く("http://www.vendor.example/")
         End If
     End Sub
 

@@ -104,6 +104,8 @@ Public Class _ノードタブクラス
 
     Public Sub 画面更新(ByVal 引上ノード As ノードクラス, ByVal 引下ノード As ノードクラス)
 
+        ' A rebuild is no mouse selection, even with the mouse still over the tabs.
+        手動でセレクト = False
         TabPages.Clear()
 
         If IsNothing(引上ノード) Then

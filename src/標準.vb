@@ -38,6 +38,22 @@ Public Module 標準
     End Sub
 
     ''' <summary>
+    ''' Opens a folder, web page or file with the system's program. Where that start is refused (Mono
+    ''' no longer reaches xdg-open itself), the same path goes to xdg-open; without it, that start
+    ''' throws as before.
+    ''' </summary>
+    Public Sub 既定のプログラムで開く(ByVal パス As String)
+        Try
+            System.Diagnostics.Process.Start(パス)
+        Catch ex As System.ComponentModel.Win32Exception
+            ' xdg-open does not read "\" as a separator as Mono does, so a path found with "/" goes that way.
+            Dim 渡すパス As String = パス.Replace("\"c, "/"c)
+            If Not System.IO.File.Exists(渡すパス) AndAlso Not System.IO.Directory.Exists(渡すパス) Then 渡すパス = パス
+            System.Diagnostics.Process.Start(New System.Diagnostics.ProcessStartInfo("xdg-open", """" & 渡すパス & """") With {.UseShellExecute = False})
+        End Try
+    End Sub
+
+    ''' <summary>
     ''' The folder of the file, ending in a separator.
     ''' </summary>
     Public Function 文字列フォルダパス取得_ファイルパスから_円有り(ByVal パス As String) As String

@@ -193,6 +193,7 @@ Public Class ファイルTests
             Assert.False(画面.ボタン保存3子明細上書保存.Enabled)
             Assert.True(画面.ファイルコマンド_指定ファイルパスを拡張子別に処理(パス))
             Assert.True(画面.ボタン保存3子明細上書保存.Enabled)
+            Assert.Equal(パス, 画面.Text)
             Assert.Equal("掘削", 画面.DGV(11, 3).Value)
             行を入力(画面, 画面.DGV.参現在ノード, 4, "埋戻し", "1", "50")
             答えたダイアログ.Clear()

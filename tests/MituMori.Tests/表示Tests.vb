@@ -68,6 +68,36 @@ Public Class 表示Tests
     End Sub
 
     <Fact>
+    Public Sub 三階層目から上のタブで最上位明細を押すとエラーなく移りマウスがタブ上でも子明細に下りる()
+        Dim 画面 As _MForm = メイン画面を開く()
+        Try
+            子明細に下りる(画面, 5)
+            子明細に下りる(画面, 5)
+            画面.全部表示ToolStripMenuItem.PerformClick()
+            Dim タブ As _ノードタブクラス = 画面.ノードタブ上
+            Assert.Equal("0", タブ.TabPages(0).Name)
+            Dim 枠 = タブ.GetTabRect(0)
+            Dim マウス = New MouseEventArgs(MouseButtons.Left, 1, 枠.X + 5, 枠.Y + 5, 0)
+            Dim 送る = Sub(操作 As String) GetType(Control).GetMethod(操作, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(タブ, {If(操作 = "OnMouseEnter", EventArgs.Empty, マウス)})
+            For Each 操作 In {"OnMouseEnter", "OnMouseMove", "OnMouseDown", "OnMouseUp"}
+                送る(操作)
+            Next
+            Application.DoEvents()
+            Assert.Equal(0, 画面.DGV.現在ノードID)
+
+            ' The mouse is still over the tabs when Ctrl+Down opens the child of row 5.
+            送る("OnMouseMove")
+            Dim 子ID As Integer = 画面.DGV.指定行要素_行指定(5).子明細ID
+            画面.DGV.CurrentCell = 画面.DGV(11, 5)
+            キー(画面, Keys.Control Or Keys.Down)
+            Application.DoEvents()
+            Assert.Equal(子ID, 画面.DGV.現在ノードID)
+        Finally
+            閉じる(画面)
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub 頁追加で行が一頁分増えPageDownで頁番号が進む()
         Dim 画面 As _MForm = メイン画面を開く()
         Try

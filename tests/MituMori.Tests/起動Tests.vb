@@ -33,4 +33,17 @@ Public Class 起動Tests
         Assert.Equal(件数, 答えたダイアログ.Count)
     End Sub
 
+    <Fact>
+    Public Sub 二度目のエラーのログは一度目を繰り返さない()
+        Dim フォルダ As String = 宣言.パス_フォルダ_マイドキュ内エラー()
+        Dim 最新 As String = ""
+        For Each 文 In {"一度目のエラー", "二度目のエラー"}
+            ダイアログに答える(Sub() Program.ShowErrorMessage(New InvalidOperationException(文), "テスト"), DialogResult.No)
+            最新 = IO.Directory.GetFiles(フォルダ).Max()
+        Next
+        Dim 中身 As String = IO.File.ReadAllText(最新)
+        Assert.Contains("二度目のエラー", 中身)
+        Assert.DoesNotContain("一度目のエラー", 中身)
+    End Sub
+
 End Class
