@@ -253,7 +253,7 @@ Public Class PDF位置取得クラス
             Case 宣言.出力対象.見予
                 right_最右列 = 宣言.列種別.備考1
             Case 宣言.出力対象.予
-                right_最右列 = 宣言.列種別.備考0
+                right_最右列 = 宣言.列種別.備考1
         End Select
         Dim 行_項目行レクトA As Drawing.RectangleF = Me.セルレクト(宣言.列種別.記号, -1)
         Dim 行_項目行レクトB As Drawing.RectangleF = Me.セルレクト(right_最右列, -1)

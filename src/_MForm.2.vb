@@ -332,7 +332,7 @@ Partial Public Class _MForm
         ファイルコマンド_ファイル保存実行_親父たち = f.現在ファイル保存_親父だけ(プラ親父)
         ' The edited flag is cleared only when the save succeeds.
         If ファイルコマンド_ファイル保存実行_親父たち = True Then プラ親父.編集されました = False
-        画面更新_コマンド文字更新("見積り書を保存しました")
+        画面更新_コマンド文字更新(If(ファイルコマンド_ファイル保存実行_親父たち, "見積り書を保存しました", "見積り書を保存できませんでした"))
     End Function
     Function ファイルコマンド_保存実行コード_上書き保存_一般モード() As Boolean
         ' An empty folder path means the estimate has never been saved, so it is saved under a new
@@ -345,7 +345,7 @@ Partial Public Class _MForm
         End If
 
         ファイルコマンド_保存実行コード_上書き保存_一般モード = ファイルコマンド_ファイル保存実行_親父たち()
-        画面更新_コマンド文字更新("見積り書を保存しました")
+        画面更新_コマンド文字更新(If(ファイルコマンド_保存実行コード_上書き保存_一般モード, "見積り書を保存しました", "見積り書を保存できませんでした"))
 
     End Function
 
@@ -374,11 +374,18 @@ Partial Public Class _MForm
         ' An empty path means the dialog was cancelled. Nothing is saved and the result is False.
         If 保存先パス = "" Then Exit Function
 
-
+        Dim 元フォルダ As String = プラ親父.現在フォルダフルパス
+        Dim 元ファイル名 As String = プラ親父.現在ファイル名
         プラ親父.現在フォルダフルパス = 文字列フォルダパス取得_ファイルパスから_円有り(保存先パス)
         プラ親父.現在ファイル名 = 文字列_拡張子有りファイル名(保存先パス)
 
         ファイルコマンド_保存_名前を付けて保存_親父 = ファイルコマンド_ファイル保存実行_親父たち()
+        ' A failed save keeps the file the estimate had, so the title and recent list stay too.
+        If ファイルコマンド_保存_名前を付けて保存_親父 = False Then
+            プラ親父.現在フォルダフルパス = 元フォルダ
+            プラ親父.現在ファイル名 = 元ファイル名
+            Exit Function
+        End If
 
         ' The window title is set after the folder and file name are updated, so it shows the new
         ' name without its extension.

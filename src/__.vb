@@ -972,7 +972,7 @@ ByRef 引親父 As 親父クラス) As String
 
         返事 = フォルダ操作.バックアップ保存_親父(引親父, 先ファイルフルパス)
 
-        Return 正常
+        Return 返事
 
     End Function
 

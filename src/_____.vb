@@ -87,6 +87,7 @@ Public Class 親父クラス
                     Next
                     Return ""
                 Case 宣言.オプション貼付_行設定.行指定
+                    If Me.ポプリ設定.オプション貼付_貼付指定行idx >= 文字列リスト数 Then Return ""
                     仮文字列 = 文字列リスト(Me.ポプリ設定.オプション貼付_貼付指定行idx)
                     If IsNothing(仮文字列) Then Return ""
                     仮文字列 = 仮文字列.Replace(",", "")

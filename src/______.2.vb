@@ -186,8 +186,8 @@
         プラ備考1 = Nothing
     End Sub
     ''' <summary>
-    ''' Keeps symbol, name, spec and remarks but leaves the type blank. Callers set the real type
-    ''' afterwards.
+    ''' Keeps symbol, name, spec and remarks but leaves the type blank; values and their formula
+    ''' strings are cleared. Callers set the real type afterwards.
     ''' </summary>
     Public Sub 初期化_文字そのまま_属性空白行()
         パブ行属性 = 行属性.B空白行
@@ -205,6 +205,12 @@
         プラ単価1 = Nothing
         プラ金額直接指定0 = Nothing
         プラ金額直接指定1 = Nothing
+        プラ数量計算式0 = ""
+        プラ数量計算式1 = ""
+        プラ単価計算式0 = ""
+        プラ単価計算式1 = ""
+        プラ金額計算式0 = ""
+        プラ金額計算式1 = ""
     End Sub
 
     ''' <summary>

@@ -73,6 +73,8 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         Dim b色 As Brush = New SolidBrush(g_IRO)
 
         e.Graphics.DrawString(strKINGAKU, fontX, b色, rectX計, sformat)
+        b色.Dispose()
+        sformat.Dispose()
 
     End Sub
     ''' <summary>
@@ -372,7 +374,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         Dim 行要素 As 行要素クラス = Me.行要素_CurrentCell
 
 
-        If IsNothing(行属性) Then
+        If 行属性 = 宣言.行属性.Aヌル行 Then
 
             セル.Value = ""
             Exit Sub
@@ -413,8 +415,13 @@ Partial Public Class _表画面クラス : Inherits DataGridView
 
         RaiseEvent イベント_表コマンドからセル変更した("セルの文字編集")
 
-        ' After the redraw and the event, the edited cell is made current again.
-        Me.CurrentCell = Me(仮列, 仮行)
+        ' After the redraw and the event, the edited cell is made current again. When the edit
+        ' ends because the user moves to another cell, the grid refuses a new current cell in the
+        ' middle of that move, and the move stands.
+        Try
+            Me.CurrentCell = Me(仮列, 仮行)
+        Catch ex As InvalidOperationException
+        End Try
 
     End Sub
 

@@ -597,7 +597,7 @@ Partial Public Class _表画面クラス
 
 
         ' Pasted rows must fit within the node's last row index. No rows are added here.
-        If 行データのリスト.Count + 貼付位置行idx > 参現在ノード.最大行idx Then
+        If 行データのリスト.Count + 貼付位置行idx - 1 > 参現在ノード.最大行idx Then
             MsgBox("行が足りません、ページ追加してから実行してください")
             Exit Sub
         End If
@@ -886,6 +886,10 @@ Partial Public Class _表画面クラス
 
         Dim ret As Boolean
         ret = C内部処理用大部屋ファイル.ファイル保存_クリップボード行リスト(C行コピーのクリップわーくフルパス, 行copy_set2)
+        If ret = False Then
+            MsgBox("切り取った行を保存できませんでした")
+            Exit Sub
+        End If
 
         ' The file is saved before rows are blanked. Rows are blanked, not removed, so row
         ' positions below stay the same.

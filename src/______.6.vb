@@ -633,6 +633,7 @@ Partial Public Class _表画面クラス
                         Me.CurrentCell = Item(r列idx, r行idx)
                     End If
                 End If
+                ボ.Dispose()
             Case Else
                 Exit Sub
         End Select

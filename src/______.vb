@@ -674,7 +674,7 @@ Public Class ノードクラス
 
     ''' <summary>
     ''' Same boundary search as _計改合中小, written as an Excel SUM over column I, where list index i is
-    ''' sheet row i + 2. A boundary at index 4 and this row at 10 give "=SUM(I6:I11)".
+    ''' sheet row i + 2. A boundary at index 4 and this row at 10 give "=SUM(I7:I11)".
     ''' </summary>
     Public ReadOnly Property _計改合中小_エクセル範囲文字列(ByVal 引行 As Integer, ByVal 明細番号0から3 As Integer, 引親父 As 親父クラス) As String
         Get
@@ -722,7 +722,7 @@ Public Class ノードクラス
                 ' Empty when no rows lie between the boundary and this row.
                 Return ""
             Else
-                Dim str As String = "=SUM(I" & 範囲開始行idx + 2 & ":I" & 引行 - 1 + 2 & ")"
+                Dim str As String = "=SUM(I" & 範囲開始行idx + 1 + 2 & ":I" & 引行 - 1 + 2 & ")"
                 Return str
             End If
 
@@ -1435,9 +1435,9 @@ Public Class ノードクラス
         End Get
     End Property
     ''' <summary>
-    ''' Does nothing when a total or N改計行 row already exists. Otherwise the row at the index that
-    ''' was last before any page is added becomes the total. A full blank page is appended first
-    ''' when that row is not blank.
+    ''' Does nothing when a total or N改計行 row already exists. Otherwise the last row becomes the
+    ''' total. When that row is not blank, a full blank page is appended first and its last row
+    ''' becomes the total.
     ''' </summary>
     Public Sub 再配置_合計行挿入_なければ(ByRef 引親父 As 親父クラス)
         For Each 行要素 As 行要素クラス In Me.行要素リスト
@@ -1450,6 +1450,7 @@ Public Class ノードクラス
         Dim 直前行の位置 As Integer = Me.行要素リストcount - 1
         If Me.指定行要素_行指定(直前行の位置).パブ行属性 <> 宣言.行属性.B空白行 Then
             Me.空白頁追加(引親父)
+            直前行の位置 = Me.行要素リストcount - 1
         End If
         Me.属性セット_ビューから(直前行の位置, 宣言.行属性.L合計, 引親父)
     End Sub
@@ -1745,17 +1746,18 @@ Public Class ノードクラス
     End Property
 
     ''' <summary>
-    ''' Row 0 of the new child takes the text of the parent row, and the row is linked to the child
-    ''' through 子明細ID.
+    ''' The title row of the new child takes the text of the parent row, and the row is linked to
+    ''' the child through 子明細ID.
     ''' </summary>
     Public Function はじめて親行を開くときノード追加(ByRef 引行要素 As 行要素クラス, ByRef 引親父 As 親父クラス) As Boolean
 
         Dim a子ノード As ノードクラス = 引親父.子ノード追加_ID付与(Me.ノードID)
-        a子ノード.行要素リスト(0)._記号 = 引行要素._記号
-        a子ノード.行要素リスト(0)._名称 = 引行要素._名称
-        a子ノード.行要素リスト(0)._仕様 = 引行要素._仕様
-        a子ノード.行要素リスト(0)._備考(0) = 引行要素._備考(0)
-        a子ノード.行要素リスト(0)._備考(1) = 引行要素._備考(1)
+        Dim a子タイトル行 As 行要素クラス = a子ノード.タイトル行要素FUNC
+        a子タイトル行._記号 = 引行要素._記号
+        a子タイトル行._名称 = 引行要素._名称
+        a子タイトル行._仕様 = 引行要素._仕様
+        a子タイトル行._備考(0) = 引行要素._備考(0)
+        a子タイトル行._備考(1) = 引行要素._備考(1)
         引行要素.子明細ID = a子ノード.ノードID
 
         Return True

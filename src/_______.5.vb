@@ -34,7 +34,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
     Protected Overrides Function ProcessDataGridViewKey(ByVal e As KeyEventArgs) As Boolean
         If 参親父.ポプリ設定.動作設定_右移動します = True Then
             If e.KeyCode = Keys.Enter Then
-                Return ProcessTabKey(e.KeyCode)
+                Return ProcessTabKey(e.KeyData)
             End If
         End If
         Return MyBase.ProcessDataGridViewKey(e)

@@ -420,11 +420,13 @@ Partial Public Class _表画面クラス
                 End If
             End If
 
-            ' The size is 75% of 選択後文字, so 12 pt gives 9 pt. A new font is built for every row.
-            Dim r縮小用小フォント As New Font(Me.参親父.アプリ設定.フォント_画面_選択後文字.Name, _
-            Me.参親父.アプリ設定.フォント_画面_選択後文字.Size * 0.75)
+            ' The size is 75% of 選択後文字, so 12 pt gives 9 pt. The font is built only for a row
+            ' that has cells to shrink.
+            Dim r縮小用小フォント As Font = Nothing
 
             If r文字縮小.Count > 0 Then
+                r縮小用小フォント = New Font(Me.参親父.アプリ設定.フォント_画面_選択後文字.Name, _
+                Me.参親父.アプリ設定.フォント_画面_選択後文字.Size * 0.75)
                 For Each r列idx As Integer In r文字縮小
                     Dim wcell As System.Windows.Forms.DataGridViewCell = Me.Item(r列idx, r行index)
                     If IsNothing(wcell.Style) = False Then
@@ -908,6 +910,7 @@ Partial Public Class _表画面クラス
             e.Graphics.DrawLine(p, x1 + w5, y2, x1 + w5, y3)
             e.Graphics.DrawLine(p, x1 + w4, y2, x1 + w4, y3)
             e.Graphics.DrawLine(p, x1 + w3, y2, x1 + w3, y3)
+            p.Dispose()
 
             '********    項目行項目文字　描画
             Dim r項目文字 As String = ""
@@ -944,6 +947,9 @@ Partial Public Class _表画面クラス
             Dim defaultBrush As Brush = New SolidBrush(defaultColor)
             e.Graphics.DrawString(r項目文字, f項目フォント, defaultBrush, r文字項目, sf項目文字)
             e.Graphics.DrawString(r項目Unit, fUnitフォント, defaultBrush, r文字Unit, sfUnit文字)
+            defaultBrush.Dispose()
+            sf項目文字.Dispose()
+            sfUnit文字.Dispose()
             '****************
             Dim r絵_背景各前 As DataGridViewPaintParts = (e.PaintParts And Not r絵_背景選択 And Not DataGridViewPaintParts.ContentForeground)
 

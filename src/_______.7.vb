@@ -75,6 +75,8 @@ Partial Public Class _表画面クラス
 
         e.Graphics.DrawString(上行, vbフォント, vb文字描画ブラシ, 描画矩形上下, sf)
         e.Graphics.DrawString(下行, vbフォント, vb文字描画ブラシ, 描画矩形下上, sf)
+        vb文字描画ブラシ.Dispose()
+        sf.Dispose()
 
     End Sub
     ''' <summary>
@@ -149,6 +151,8 @@ Partial Public Class _表画面クラス
 
         e.Graphics.DrawString(上行, vbフォント, vb文字描画ブラシ, 描画矩形上, sf)
         e.Graphics.DrawString(下行, vbフォント, vb文字描画ブラシ, 描画矩形下, sf)
+        vb文字描画ブラシ.Dispose()
+        sf.Dispose()
 
     End Sub
     Private Sub オーナードロー行ヘッダー(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
@@ -170,6 +174,7 @@ Partial Public Class _表画面クラス
                 Dim 行終線長 As Decimal = e.CellBounds.Width * 4 / 6
                 Dim 若葉u2_t As New Pen(Color.Gray, 2)
                 e.Graphics.DrawLine(若葉u2_t, CSng(行終線左), Convert.ToSingle(セル上) + 行終線上, CSng(行終線左 + 行終線長), Convert.ToSingle(セル上) + 行終線上)
+                若葉u2_t.Dispose()
 
             End If
 
@@ -202,6 +207,7 @@ Partial Public Class _表画面クラス
                         e.Graphics.DrawLine(Pen_t, CSng(上線左x), Convert.ToSingle(上線中点y), CSng(上線終点x), Convert.ToSingle(上線中点y))
 
                 End Select
+                Pen_t.Dispose()
 
             Case Else    ' 何も描かないパターン
         End Select
@@ -225,6 +231,7 @@ Partial Public Class _表画面クラス
         ElseIf セル_改頁.Value = "1" Then
             Dim 太字 As New Pen(Color.Blue, 3)
             e.Graphics.DrawLine(太字, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル右), Convert.ToSingle(セル上))
+            太字.Dispose()
         End If
     End Sub
     Private Sub オーナードロー行属性列(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
@@ -253,6 +260,7 @@ Partial Public Class _表画面クラス
 
         Dim g As Graphics = e.Graphics
         g.FillRectangle(塗潰しブラシ, CSng(色帯左), CSng(セル上 + f), CSng(色帯幅), CSng(色帯高さ))
+        塗潰しブラシ.Dispose()
 
 
         Dim 行属性文字 As String = 参現在ノード.行属性文字(行, 参親父)
@@ -276,6 +284,7 @@ Partial Public Class _表画面クラス
                 If 行属性文字 <> "■" Then
                     Dim 若葉u2_t As New Pen(Color.Gray, 2)
                     g.DrawRectangle(若葉u2_t, CSng(色帯左), CSng(セル上 + f), CSng(色帯幅), CSng(色帯高さ))
+                    若葉u2_t.Dispose()
                 End If
             End If
         Else
@@ -283,12 +292,15 @@ Partial Public Class _表画面クラス
                 If 行属性文字 <> "■" Then
                     Dim 黒u1_t As New Pen(Color.Black, 1)
                     g.DrawRectangle(黒u1_t, CSng(色帯左), CSng(セル上 + f), CSng(色帯幅), CSng(色帯高さ))
+                    黒u1_t.Dispose()
                 End If
             End If
         End If
 
         数量ブラシ = New SolidBrush(文字色)
         e.Graphics.DrawString(行属性文字, vbフォント, 数量ブラシ, 数量矩形全体上, sf)
+        数量ブラシ.Dispose()
+        sf.Dispose()
 
     End Sub
     ''' <summary>
@@ -317,8 +329,10 @@ Partial Public Class _表画面クラス
         Dim 幅 As Decimal = CDec(e.CellBounds.Width)
         Dim 高さ As Decimal = CDec(e.CellBounds.Height)
 
-        ' Fix truncates toward zero, so -1.25 shows "-1" and the fraction part stays negative.
+        ' Fix truncates toward zero, so -1.25 shows "-1" and "25". A negative amount under one
+        ' keeps its sign on the whole part: -0.5 shows "-0" and "5".
         Dim 整数文字列 As String = Fix(数量).ToString("#,0")
+        If 数量 < 0 And Fix(数量) = 0 Then 整数文字列 = "-" & 整数文字列
 
         Dim kk As Single = 1
         Dim kk2 As Single = 1.5
@@ -331,7 +345,7 @@ Partial Public Class _表画面クラス
 
         ' The fraction is formatted to three places and trailing zeros are trimmed. Example:
         ' 1234.5 gives "1,234" and "0.5" before the head is cut.
-        Dim 小数文字列 As String = (数量 - Fix(数量)).ToString("0.000")
+        Dim 小数文字列 As String = Math.Abs(数量 - Fix(数量)).ToString("0.000")
         Dim 小数の後 As String = 小数文字列.TrimEnd("0"c)
         小数の後 = 文字列取得_削る文頭(小数の後, 2, False)
 
@@ -362,6 +376,8 @@ Partial Public Class _表画面クラス
             sf.Alignment = StringAlignment.Near
             e.Graphics.DrawString(小数の後, vbフォント, 数量ブラシ1, 数量矩形後半上, sf)
         End If
+        数量ブラシ1.Dispose()
+        sf.Dispose()
     End Sub
     Private Sub オーナードロー桁区切り線(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
         Dim 列 As Integer = e.ColumnIndex
@@ -427,6 +443,7 @@ Partial Public Class _表画面クラス
         Dim 高さ As Decimal = CDec(e.CellBounds.Height / 2)
 
         Dim 整数文字列 As String = Fix(数量).ToString("#,0")
+        If 数量 < 0 And Fix(数量) = 0 Then 整数文字列 = "-" & 整数文字列
 
         Dim kk As Single = 1
         ' The offsets are half those of the quantity cell, matching the half-height area.
@@ -436,7 +453,7 @@ Partial Public Class _表画面クラス
         Dim 数量矩形前半上 As Rectangle = New Rectangle(CInt(セル左), CInt(セル上), CInt(Convert.ToSingle(幅前半) - kk), CInt(Convert.ToSingle(高さ) - kk3))
         Dim 数量矩形後半上 As Rectangle = New Rectangle(CInt(Convert.ToSingle(セル左 + 幅前半) - kk2), CInt(セル上), CInt(幅 - 幅前半), CInt(Convert.ToSingle(高さ) - kk3))
 
-        Dim 小数文字列 As String = (数量 - Fix(数量)).ToString("0.000")
+        Dim 小数文字列 As String = Math.Abs(数量 - Fix(数量)).ToString("0.000")
         Dim 小数の後 As String = 小数文字列.TrimEnd("0"c)
         小数の後 = 文字列取得_削る文頭(小数の後, 2, False)
 
@@ -454,6 +471,8 @@ Partial Public Class _表画面クラス
             sf.Alignment = StringAlignment.Near
             e.Graphics.DrawString(小数の後, vbフォント, 数量ブラシ1, 数量矩形後半上, sf)
         End If
+        数量ブラシ1.Dispose()
+        sf.Dispose()
     End Sub
     Private Sub オーナードロー大区切り線(sender As Object, e As System.Windows.Forms.DataGridViewCellPaintingEventArgs)
         Dim 列 As Integer = e.ColumnIndex
@@ -480,18 +499,22 @@ Partial Public Class _表画面クラス
                     Case 数量列0
                         幅2つに分ける線 = New Pen(Color.DarkGray, 2)
                         e.Graphics.DrawLine(幅2つに分ける線, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        幅2つに分ける線.Dispose()
                     Case 数量列1
                         Dim 幅2つに分ける線2 As Pen = New Pen(Color.PaleGreen, 4)
                         e.Graphics.DrawLine(幅2つに分ける線2, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        幅2つに分ける線2.Dispose()
                 End Select
             Case 0
                 Select Case 列
                     Case 単位列0
                         Dim 幅2つに分ける線 As Pen = New Pen(Color.DarkGray, 4)
                         e.Graphics.DrawLine(幅2つに分ける線, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        幅2つに分ける線.Dispose()
                     Case 単位列1
                         Dim 幅2つに分ける線2 As Pen = New Pen(Color.PaleGreen, 4)
                         e.Graphics.DrawLine(幅2つに分ける線2, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        幅2つに分ける線2.Dispose()
                 End Select
         End Select
 
@@ -600,11 +623,12 @@ Partial Public Class _表画面クラス
 
                 オーナードロー大区切り線(sender, e)
 
-                ' For the listed columns, the remaining parts are painted without the border. All
-                ' other columns get every part not yet painted. Handled stops the grid from
-                ' painting the cell again over the custom drawing.
+                ' For the listed columns, the remaining parts are painted without the border and
+                ' without the cell's own text, which the custom drawing replaces. All other columns
+                ' get every part not yet painted. Handled stops the grid from painting the cell
+                ' again over the custom drawing.
                 If 実体作成済 Then
-                    Dim 塗り除く指定 As DataGridViewPaintParts = ((e.PaintParts And Not 塗り指定) And Not DataGridViewPaintParts.Border)
+                    Dim 塗り除く指定 As DataGridViewPaintParts = ((e.PaintParts And Not 塗り指定) And Not DataGridViewPaintParts.Border And Not DataGridViewPaintParts.ContentForeground)
                     e.Paint(e.ClipBounds, 塗り除く指定)
                     e.Handled = True
                 Else

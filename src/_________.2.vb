@@ -45,10 +45,10 @@ Public Class _ノードタブクラス
         sf.FormatFlags = System.Drawing.StringFormatFlags.NoWrap
 
         'タブを塗りつぶす
-        e.Graphics.FillRectangle(foreBrush, e.Bounds)
+        e.Graphics.FillRectangle(backBrush, e.Bounds)
 
         'タブにテキストを描画する
-        e.Graphics.DrawString(tabText, e.Font, backBrush, CType(e.Bounds, System.Drawing.RectangleF), sf)
+        e.Graphics.DrawString(tabText, e.Font, foreBrush, CType(e.Bounds, System.Drawing.RectangleF), sf)
 
     End Sub
 
@@ -168,7 +168,7 @@ Public Class _ノードタブクラス
         If 判定整数かどうか(TabPages.Item(e.TabPageIndex).Name) = False Then
             MsgBox("数字ちゃうがな　キャンセルや")
 
-            MsgBox("Me.TabPages(e.TabPageIndex).Name")
+            MsgBox(Me.TabPages(e.TabPageIndex).Name)
             e.Cancel = True
             Exit Sub
         End If
@@ -178,7 +178,7 @@ Public Class _ノードタブクラス
 
         Select Case TabIndexID
             Case -2 '子明細は作成されているが table明細コード に登録されていない
-                Dim SelectedTabName As String = SelectedTab.Text
+                Dim SelectedTabName As String = TabPages.Item(e.TabPageIndex).Text
                 MsgBox(SelectedTabName + "にはまだ子明細が作成されていません。" + vbNewLine + _
                        "親明細の画面から開いてください。", MsgBoxStyle.Exclamation)
                 e.Cancel = True

@@ -290,8 +290,8 @@ Public Class セルボックスクラス
 
     Public Sub キーダウン_セル内改行()
 
-        ' Splits only when the upper box is empty.
-        If TB上.Text = "" Then
+        ' Splits only when the upper box is empty and the cell takes two lines.
+        If TB上.Text = "" AndAlso Not Me.一行です Then
 
             Dim p As Integer = TB下.SelectionStart
             Dim 全部の文字列 As String = TB下.Text
@@ -334,6 +334,7 @@ Public Class セルボックスクラス
         Dim 計測用sf As StringFormat = 共有メモリ.計測用sf
 
         Dim 計測文字サイズ As SizeF = 計測用図.MeasureString(ラベル.Text, 計測用font, 1000, 計測用sf)
+        計測用図.Dispose()
 
 
         ' The form only grows, never shrinks, with 10 pixels added: 500 measured in a 452-wide

@@ -37,8 +37,8 @@ Public Class オプション貼付設定フォームクラス
 			Case 宣言.オプション貼付_行設定.行指定
 				R行指定.Checked = True
 		End Select
-		If 参親父.ポプリ設定.オプション貼付_貼付指定行idx > 参親父.ポプリ設定.オプション貼付_貼付行数 Then
-			参親父.ポプリ設定.オプション貼付_貼付指定行idx = 参親父.ポプリ設定.オプション貼付_貼付行数
+		If 参親父.ポプリ設定.オプション貼付_貼付指定行idx > 参親父.ポプリ設定.オプション貼付_貼付行数 - 1 Then
+			参親父.ポプリ設定.オプション貼付_貼付指定行idx = 参親父.ポプリ設定.オプション貼付_貼付行数 - 1
 		End If
 		N行指定.Value = 参親父.ポプリ設定.オプション貼付_貼付指定行idx + 1
 	End Sub
@@ -161,7 +161,7 @@ Public Class オプション貼付設定フォームクラス
 					If data.StartsWith("""") Then
 						data = 文字列取得_削る文頭(data, 1, False)
 					End If
-					data.Replace(vbLf, vbCrLf)
+					data = data.Replace(vbLf, vbCrLf)
 				End If
 				If LS2.Count > F列数 Then
 					F列数 = LS2.Count
@@ -185,7 +185,7 @@ Public Class オプション貼付設定フォームクラス
 					If data.StartsWith("""") Then
 						data = 文字列取得_削る文頭(data, 1, False)
 					End If
-					data.Replace(vbLf, vbCrLf)
+					data = data.Replace(vbLf, vbCrLf)
 					LS2(xj) = data
 
 				End If

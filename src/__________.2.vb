@@ -266,7 +266,7 @@ Public Class アプリ帳票設定クラス
 
 #Region "初期化変更フィールド"
     Public Sub 初期化変更フィールド()
-        If IsNothing(Me.レイアウト再配置_小計後余白) Then Me.レイアウト再配置_小計後余白 = 1
+        Me.レイアウト再配置_小計後余白 = 1
     End Sub
 
     ''' <summary>

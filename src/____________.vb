@@ -22,8 +22,8 @@ Public Class 掛け率処理フォームクラス
         N100.Value = 参親父.ポプリ設定.掛率設定_N100
         N1000.Value = 参親父.ポプリ設定.掛率設定_N1000
         N10000.Value = 参親父.ポプリ設定.掛率設定_N10000
-        ' Setting Checked in code raises no MouseClick, so the current-amount labels are refreshed
-        ' explicitly after this.
+        ' Setting Checked raises CheckedChanged only when the check changes, so the current-amount
+        ' labels are refreshed explicitly after this.
         Select Case 参親父.ポプリ設定.掛率設定_方向
             Case 掛率処理方向.左から左
                 R左から左.Checked = True
@@ -136,8 +136,10 @@ Public Class 掛け率処理フォームクラス
             e.Handled = True
         End If
     End Sub
-    Private Sub R右から右_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles R左から左.MouseClick, R右から左.MouseClick, R左から右.MouseClick, R右から右.MouseClick
+    Private Sub R右から右_MouseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles R左から左.CheckedChanged, R右から左.CheckedChanged, R左から右.CheckedChanged, R右から右.CheckedChanged
         画面更新現在金額()
+        比率左更新()
+        目標金額から右比率更新()
     End Sub
     Public Sub 目標金額から右比率更新()
         Dim 現在元 As Decimal
@@ -240,6 +242,11 @@ Public Class 掛け率処理フォームクラス
             Case Else
                 現在元 = 現在見積
         End Select
+
+        If 現在元 = 0 Then
+            MsgBox("元の金額が0なので比率を計算できません")
+            Exit Sub
+        End If
 
         ' Ratio as a percentage, e.g. target 900,000 over base 1,200,000 gives 75.
         T目標 = (CDec(T目標金額右.Text) * 100) / 現在元

@@ -111,12 +111,12 @@ Imports System.Runtime.Serialization
     End Sub
 
     Public Sub 初期化ノンシリアライズ()
-        If IsNothing(初回起動です) Then 初回起動です = True
+        初回起動です = True
         出力設定_初期値 = 0
         出力設定_初期値_別紙明細 = 0
         出力設定_出力範囲 = 処理範囲.現在明細のみ
-        If IsNothing(判定_無保存警告する) Then 判定_無保存警告する = True
-        If IsNothing(動作設定_自動保存する) Then 動作設定_自動保存する = True
+        判定_無保存警告する = True
+        動作設定_自動保存する = True
         ' Enforces a minimum autosave interval of 10; a value of 0 from data lacking this field
         ' becomes 10.
         If 動作設定_自動保存間隔 < 10 Then 動作設定_自動保存間隔 = 10

@@ -68,6 +68,14 @@ Public Class セル編集Tests
             Assert.Equal("杭", 貼った行._名称)
             Assert.Equal("本", 貼った行._単位(0))
             Assert.Equal(3600L, 親父(画面).起動時処理合計フル更新(0))
+
+            ' The quantity is taken from the chosen second row, which a one-row paste lacks.
+            親父(画面).ポプリ設定.オプション貼付_貼付フラグ = オプション貼付_行設定.行指定
+            親父(画面).ポプリ設定.オプション貼付_貼付指定行idx = 1
+            セル選択(画面, 10, 4)
+            画面.ToolStripMenuItem1.PerformClick()
+            Assert.Equal("杭", 行(画面, 4)._名称)
+            Assert.Equal(3600L, 親父(画面).起動時処理合計フル更新(0))
         Finally
             閉じる(画面)
         End Try
@@ -253,6 +261,22 @@ Public Class セル編集Tests
             Assert.False(画面.プラ単位くん.Visible)
             Assert.Equal("m2", 行(画面, 3)._単位(0))
             Assert.Equal("m2", 画面.DGV(単位列, 3).Value)
+        Finally
+            閉じる(画面)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub 選択の無いセルに打った文字は行に入らない()
+        Dim 画面 As _MForm = メイン画面を開く()
+        Try
+            ' A refresh clears the selection and leaves the current cell.
+            画面.DGV.CurrentCell = 画面.DGV(11, 3)
+            画面.DGV.ClearSelection()
+            キー(画面, Keys.A)
+            画面.DGV.CurrentCell.Value = "型枠"
+            Assert.Equal("", 画面.DGV(11, 3).Value)
+            Assert.Equal("", 行(画面, 3)._名称)
         Finally
             閉じる(画面)
         End Try

@@ -56,8 +56,11 @@ Public Module テスト用
                 If 窓たち.Count = 1 AndAlso 相手 IsNot Nothing AndAlso Not 操作済み Then
                     操作済み = True
                     相手.BeginInvoke(Sub()
-                                       操作(相手)
-                                       If Not 相手.IsDisposed Then 相手.Close()
+                                       Try
+                                           操作(相手)
+                                       Finally
+                                           If Not 相手.IsDisposed Then 相手.Close()
+                                       End Try
                                    End Sub)
                 End If
             End Sub

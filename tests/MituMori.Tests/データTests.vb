@@ -141,8 +141,12 @@ Public Class データTests
                     率掛け.Button3.PerformClick()
                     率掛け.T目標金額右.Text = "3000000"
                     率掛け.Button3.PerformClick()
+                    ' The budget of the row is 0.
+                    率掛け.R右から右.Checked = True
+                    率掛け.T目標金額右.Text = "1000"
+                    率掛け.Button3.PerformClick()
                 End Sub)
-            Assert.Equal({"数値ではありません", "変換比率は1～10000％になるようにしてください"}, 答えたダイアログ)
+            Assert.Equal({"数値ではありません", "変換比率は1～10000％になるようにしてください", "元の金額が0なので比率を計算できません"}, 答えたダイアログ)
             Assert.Equal("3,000", 画面.DGV(16, 3).FormattedValue)
         Finally
             閉じる(画面)
@@ -181,13 +185,19 @@ Public Class データTests
         Dim 画面 As _MForm = メイン画面を開く()
         Try
             Clipboard.SetText("A1" & vbTab & "2" & vbTab & "型枠")
+            Dim 指定行 As Decimal = 0
+            ' The stored chosen row is the second of one pasted row.
+            親父(画面).ポプリ設定.オプション貼付_貼付行数 = 1
+            親父(画面).ポプリ設定.オプション貼付_貼付指定行idx = 1
             ダイアログを操作(Of オプション貼付設定フォームクラス)(Sub() 画面.オプション貼付の設定ToolStripMenuItem1.PerformClick(),
                 Sub(設定)
+                    指定行 = 設定.N行指定.Value
                     Dim 押す = GetType(DataGridView).GetMethod("OnCellMouseDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
                     押す.Invoke(設定.DGV, {New DataGridViewCellMouseEventArgs(1, 0, 5, 5, New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0))})
                     設定.N名称.Value = 3
                     設定.Button1.PerformClick()
                 End Sub)
+            Assert.Equal(1D, 指定行)
             Assert.Equal(2, 親父(画面).ポプリ設定.オプション貼付_名称idx)
 
             画面.DGV.CurrentCell = 画面.DGV(10, 3)

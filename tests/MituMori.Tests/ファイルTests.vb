@@ -241,6 +241,38 @@ Public Class ファイルTests
     ''' Once the interval has passed, the next change of sheet writes the backup, and the one after
     ''' that is due an interval later; an opened file is copied to the backup folder first.
     ''' </summary>
+    ''' <summary>
+    ''' A save as that cannot be written (the name is longer than the file system takes) says so
+    ''' and leaves the estimate's file, title and recent list as they were.
+    ''' </summary>
+    <Fact>
+    Public Sub 書けなかった名前を付けて保存は元のファイルのまま()
+        Dim 画面 As _MForm = メイン画面を開く()
+        Try
+            行を入力(画面, 親父(画面).指定ノード(0), 3, "型枠", "2", "1500")
+            Dim タイマー As New Timer With {.Interval = 50}
+            AddHandler タイマー.Tick,
+                Sub()
+                    Dim 窓 As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                    If 窓 Is Nothing Then Return
+                    タイマー.Stop()
+                    窓.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = "無題").Text = New String("長"c, 100) & ".EBS"
+                    窓.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                End Sub
+            タイマー.Start()
+            画面.ボタン保存2名前を付けて保存.PerformClick()
+            タイマー.Dispose()
+
+            Assert.Equal("見積り書を保存できませんでした", 画面.LBコマンド.Text)
+            Assert.Equal("無題", 画面.Text)
+            Assert.Equal("無題.EBS", 親父(画面).現在ファイル名)
+            Assert.Empty(親父(画面).ポプリ設定.最近使ったファイルリスト)
+            Assert.True(親父(画面).編集されました)
+        Finally
+            閉じる(画面)
+        End Try
+    End Sub
+
     <Fact>
     Public Sub 自動保存と起動時バックアップはバックアップフォルダに書く()
         Dim バックアップ As String = パス_フォルダ_マイドキュ内バックアップ()
@@ -263,6 +295,10 @@ Public Class ファイルTests
             キー(画面, Keys.Control Or Keys.S)
             Assert.True(画面.ファイルコマンド_指定ファイルパスを拡張子別に処理(パス))
             Assert.NotEmpty(Directory.GetFiles(バックアップ, "*_起動時バックアップ_バックアップ元.EBS"))
+            ' From 60 minutes to 10, the next autosave is due within 10 minutes.
+            ダイアログに答える(Sub() 画面.B自動保存60.PerformClick(), DialogResult.OK)
+            ダイアログに答える(Sub() 画面.B自動保存10.PerformClick(), DialogResult.OK)
+            Assert.True(共有メモリ.無保存警告時間 < Date.Now.AddMinutes(11))
         Finally
             画面.Close()
         End Try

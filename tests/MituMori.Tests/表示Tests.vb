@@ -213,4 +213,30 @@ Public Class 表示Tests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub 名称のセルには描いた文字だけが出て表自身の文字は重ならない()
+        Dim 画面 As _MForm = メイン画面を開く()
+        Try
+            セルに入力(画面, 11, 3, "型枠")
+            画面.DGV.ClearSelection()
+            ' The grid's own text of the cell is made long, so that only it could reach the
+            ' right half of the cell.
+            AddHandler 画面.DGV.CellFormatting,
+                Sub(s, e)
+                    If e.RowIndex = 3 AndAlso e.ColumnIndex = 11 Then e.Value = StrDup(40, "■")
+                End Sub
+            Dim 枠 As Drawing.Rectangle = 画面.DGV.GetCellDisplayRectangle(11, 3, False)
+            Using 絵 As New Drawing.Bitmap(画面.DGV.Width, 画面.DGV.Height)
+                画面.DGV.DrawToBitmap(絵, New Drawing.Rectangle(Drawing.Point.Empty, 絵.Size))
+                For x As Integer = 枠.Left + 枠.Width \ 2 To 枠.Right - 4
+                    For y As Integer = 枠.Top + 2 To 枠.Bottom - 3
+                        Assert.True(絵.GetPixel(x, y).GetBrightness() > 0.5F, x & "," & y)
+                    Next
+                Next
+            End Using
+        Finally
+            閉じる(画面)
+        End Try
+    End Sub
+
 End Class

@@ -180,4 +180,19 @@ Public Class 設定Tests
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Reading saved settings starts from an object whose field initializers have not run, as
+    ''' the formatter makes it, so fields missing from older data keep what OnDeserializing sets.
+    ''' </summary>
+    <Fact>
+    Public Sub 古い設定に無い項目は既定値で読まれる()
+        Dim 動作 = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(ポプリ動作設定クラス)), ポプリ動作設定クラス)
+        動作.OnDeserializingMethod(New Runtime.Serialization.StreamingContext())
+        Assert.Equal({True, True, True}, {動作.初回起動です, 動作.判定_無保存警告する, 動作.動作設定_自動保存する})
+
+        Dim 帳票 = CType(Runtime.Serialization.FormatterServices.GetUninitializedObject(GetType(アプリ帳票設定クラス)), アプリ帳票設定クラス)
+        帳票.OnDeserializingMethod(New Runtime.Serialization.StreamingContext())
+        Assert.Equal(1, 帳票.レイアウト再配置_小計後余白)
+    End Sub
+
 End Class
