@@ -613,42 +613,42 @@ Public Class アプリ帳票設定クラス
     ''' </summary>
     Public ReadOnly Property レイアウト比率記号() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_記号幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_記号幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率名称() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_名称幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_名称幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率仕様() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_仕様幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_仕様幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率単位() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_単位幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_単位幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率数量() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_数量幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_数量幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率単価() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_単価幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_単価幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率金額() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_金額幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_金額幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率備考() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_備考幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_備考幅 / レイアウトヨコ合計)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率明細高() As Single
@@ -658,61 +658,61 @@ Public Class アプリ帳票設定クラス
     End Property
     Public ReadOnly Property レイアウト比率項目高() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_項目高 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_画面_項目高 / レイアウトヨコ合計)), 1)
         End Get
     End Property
 
     ''' <summary>
-    ''' Same formula and same divisor, レイアウトヨコ合計, as the ratios without P above.
+    ''' Same formula as the ratios without P above, with the print sizes over レイアウトヨコ合計P.
     ''' </summary>
     Public ReadOnly Property レイアウト比率P記号() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_記号幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_記号幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P名称() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_名称幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_名称幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P仕様() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_仕様幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_仕様幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P単位() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_単位幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_単位幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P数量() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_数量幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_数量幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P単価() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_単価幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_単価幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P金額() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_金額幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_金額幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P備考() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_備考幅 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_備考幅 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P明細高() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_明細高 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_明細高 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
     Public ReadOnly Property レイアウト比率P項目高() As Single
         Get
-            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_項目高 / レイアウトヨコ合計)), 1)
+            Return 宣言.丸め_偶数丸め((100 * (帳票設定_印刷_項目高 / レイアウトヨコ合計P)), 1)
         End Get
     End Property
 
