@@ -350,11 +350,11 @@ Public Class PDF位置取得クラス
         Dim 枠左 As Single = セルレクト.Left + 変換後インデントポイント
         Dim 枠トップ As Single = セルレクト.Top + タテ余白
         Dim 枠下 As Single = 枠トップ + 文字サイズ
-        ' 枠高 holds the box's Y, not a height, and 枠幅が holds the height. The box ends at one
-        ' gap plus one size above the lower edge and reaches 0.1 size lower than セル下レクト下詰.
-        Dim 枠高 As Single = CSng(枠下 - 文字サイズ * 1.1)
-        Dim 枠幅が As Single = CSng(文字サイズ * 1.1)
-        Dim 出力布石レクト As New Drawing.RectangleF(枠左, 枠高, 枠幅, 枠幅が)
+        ' The box ends at one gap plus one size above the lower edge and reaches 0.1 size lower
+        ' than セル下レクト下詰.
+        Dim 枠顎 As Single = CSng(枠下 - 文字サイズ * 1.1)
+        Dim 枠高 As Single = CSng(文字サイズ * 1.1)
+        Dim 出力布石レクト As New Drawing.RectangleF(枠左, 枠顎, 枠幅, 枠高)
         Return 出力布石レクト
 
     End Function
@@ -425,10 +425,10 @@ Public Class PDF位置取得クラス
         Return 仕様枠
 
     End Function
-    Public Function 枠単位(ByVal 枚目 As Integer) As Drawing.RectangleF
-        Dim 枠top As Single = 一行枠レクト(枚目).Top
-        Dim 枠Left As Single = 一行枠レクト(枚目).Left + 左変換後_単位0
-        Dim 枠高さ As Single = 一行枠レクト(枚目).Height
+    Public Function 枠単位(ByVal 行idx As Integer) As Drawing.RectangleF
+        Dim 枠top As Single = 一行枠レクト(行idx).Top
+        Dim 枠Left As Single = 一行枠レクト(行idx).Left + 左変換後_単位0
+        Dim 枠高さ As Single = 一行枠レクト(行idx).Height
 
         Dim 枠幅 As Single = 幅変換後_単位
 
