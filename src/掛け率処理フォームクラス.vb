@@ -136,7 +136,7 @@ Public Class 掛け率処理フォームクラス
             e.Handled = True
         End If
     End Sub
-    Private Sub R右から右_MouseClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles R左から左.CheckedChanged, R右から左.CheckedChanged, R左から右.CheckedChanged, R右から右.CheckedChanged
+    Private Sub R右から右_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles R左から左.CheckedChanged, R右から左.CheckedChanged, R左から右.CheckedChanged, R右から右.CheckedChanged
         画面更新現在金額()
         比率左更新()
         目標金額から右比率更新()
