@@ -42,9 +42,6 @@ Public Class 掛け率処理フォームクラス
         ' explicitly below.
         T比率左.Value = 100
 
-        Dim 現在見積文字 As String = String.Format("{0:#,0}　", 現在見積)
-        Dim 現在予算文字 As String = String.Format("{0:#,0}　", 現在予算)
-    
         Select Case True
             Case R左から右.Checked, R左から左.Checked
                 ' Assigning Text raises TextChanged, which fills T比率右; the plain, separator-free
@@ -190,7 +187,6 @@ Public Class 掛け率処理フォームクラス
 
 
         Dim 対象ノードリスト As List(Of ノードクラス)
-        Dim R更新処理時間 As Long
 
         設定書き戻し(比率)
 
@@ -207,11 +203,9 @@ Public Class 掛け率処理フォームクラス
             R_Node.掛け率処理_イベント無し(参親父)
         Next
 
-        R更新処理時間 = 0
-
         ' Totals are rebuilt once after all items change, and before the main view is redrawn.
-        R更新処理時間 = 参親父.起動時処理合計フル更新(0)
-        R更新処理時間 = 参親父.起動時処理合計フル更新(1)
+        参親父.起動時処理合計フル更新(0)
+        参親父.起動時処理合計フル更新(1)
         参親父.安藤初期化()
         本体.画面更新コマンド_全て更新_表レイアウト更新付き()
 

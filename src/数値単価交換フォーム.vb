@@ -53,7 +53,6 @@ Public Class 数値単価交換フォーム
         Dim 範囲 As 処理範囲
         Dim 方向 As 掛率処理方向
         Dim 対象リスト As List(Of ノードクラス)
-        Dim 計算結果 As Long
 
         Select Case True
             Case Me.R方向右.Checked : 方向 = 掛率処理方向.左から右 : 種別名 = Me.R方向右.Text
@@ -78,9 +77,8 @@ Public Class 数値単価交換フォーム
 
             ノード.値交換_イベント無し(方向, 参親父)
         Next
-        計算結果 = 0
-        計算結果 = 参親父.起動時処理合計フル更新(0)
-        計算結果 = 参親父.起動時処理合計フル更新(1)
+        参親父.起動時処理合計フル更新(0)
+        参親父.起動時処理合計フル更新(1)
         Return True
     End Function
 
