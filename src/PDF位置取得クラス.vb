@@ -272,7 +272,6 @@ Public Class PDF位置取得クラス
     End Function
 
     Public Function 項目行レクト() As Drawing.RectangleF
-        Dim lastLNO As Integer = 設定くん.帳票設定_頁行数 - 1
         Dim right_最右列 As 宣言.列種別
         Select Case 設定くん.出力設定_出力対象
             Case 宣言.出力対象.見
@@ -286,7 +285,6 @@ Public Class PDF位置取得クラス
         Dim 行_項目行レクトB As Drawing.RectangleF = Me.セルレクト(right_最右列, -1)
         Dim tbl_Left As Single = 行_項目行レクトA.Left
         Dim tbl_right As Single = 行_項目行レクトB.Right
-        Dim tbl_topY As Single = 行_項目行レクトA.Bottom
         Dim tbl_Top As Single = 行_項目行レクトA.Top
         Dim tbl_Height As Single = 行_項目行レクトA.Height
         Dim tbl_Width As Single = tbl_right - tbl_Left
