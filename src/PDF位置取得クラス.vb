@@ -258,7 +258,6 @@ Public Class PDF位置取得クラス
         Dim 行_項目行レクトA As Drawing.RectangleF = Me.セルレクト(宣言.列種別.記号, -1)
         Dim 行_項目行レクトB As Drawing.RectangleF = Me.セルレクト(right_最右列, -1)
         Dim 行_リスト最終行レクトA As Drawing.RectangleF = Me.セルレクト(宣言.列種別.記号, lastLNO)
-        Dim 行_リスト最終行レクトB As Drawing.RectangleF = Me.セルレクト(right_最右列, lastLNO)
         Dim tbl_Left As Single = 行_項目行レクトA.Left
         Dim tbl_right As Single = 行_項目行レクトB.Right
         Dim tbl_topY As Single = 行_項目行レクトA.Bottom
