@@ -384,8 +384,8 @@ Public Class PDF位置取得クラス
         Dim 枠高さ As Single = 一行枠レクト(行idx).Height
 
         Dim 枠幅 As Single = 1000
-        Dim 記号枠 As New Drawing.RectangleF(枠Left, 枠top, 枠幅, 枠高さ)
-        Return 記号枠
+        Dim ふせん枠 As New Drawing.RectangleF(枠Left, 枠top, 枠幅, 枠高さ)
+        Return ふせん枠
 
     End Function
     Public Function 枠記号(ByVal 行idx As Integer) As Drawing.RectangleF
