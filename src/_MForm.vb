@@ -2,12 +2,6 @@ Option Strict On
 Option Explicit On
 Option Infer On
 
-Imports System.Data.SqlClient
-
-Imports System.IO.Directory
-
-Imports System.Web.HttpUtility
-
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Public Class _MForm
     Inherits System.Windows.Forms.Form

@@ -1,10 +1,6 @@
 Option Strict On
-Imports MituMori.拡張メソッドリスト
 Imports MituMori.標準
-Imports MituMori.共通処理
 Imports MituMori.宣言
-Imports MituMori.基本処理
-Imports MituMori.部品
 
 
 Partial Public Class _MForm
