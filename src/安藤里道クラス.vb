@@ -44,7 +44,7 @@ Public Class 安藤里道クラス
     Sub 安藤実行()
         ' Index 0 holds the current state, so undo needs a second entry; it restores index 1 and
         ' moves index 0 to the redo list.
-        If 安藤リスト.Count > 1 Then 
+        If 安藤リスト.Count > 1 Then
             参大親分.安藤里道実行(安藤リスト(1))
             今文字 = "「" & 安藤リスト(0).説明文 & "」の取り消し"
             里道リスト追加(安藤リスト(0))
@@ -61,16 +61,16 @@ Public Class 安藤里道クラス
         End If
     End Sub
 
-   Public ReadOnly Property 文字列リスト As String
+    Public ReadOnly Property 文字列リスト As String
         Get
             Dim 返 As String = "■安藤■" & 安藤リスト.Count & "■里道■" & 里道リスト.Count
             返 += vbCrLf & "安藤リスト"
-            For Each 里 In 安藤リスト
-                返 += vbCrLf & 里.説明文
+            For Each 安 In 安藤リスト
+                返 += vbCrLf & 安.説明文
             Next
             返 += vbCrLf & "里道リスト"
-            For Each 安 In 里道リスト
-                返 += vbCrLf & 安.説明文
+            For Each 里 In 里道リスト
+                返 += vbCrLf & 里.説明文
             Next
             Return 返
         End Get

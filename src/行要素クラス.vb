@@ -284,12 +284,12 @@
                 ' Both amounts are read before the reset below, because the reset zeroes unit
                 ' price and quantity. A normal line turning into a discount line keeps its rounded
                 ' amount as the direct amount, e.g. 1,200 × 3 becomes a direct amount of 3,600.
-                Dim eljEl元金額0 As Long = Me._金額_積立用_丸め済(0, 引親父, False)
-                Dim eljEl元金額1 As Long = Me._金額_積立用_丸め済(1, 引親父, False)
+                Dim 元金額0 As Long = Me._金額_積立用_丸め済(0, 引親父, False)
+                Dim 元金額1 As Long = Me._金額_積立用_丸め済(1, 引親父, False)
                 Me.初期化_文字そのまま_属性空白行()
                 Me.パブ行属性 = 行属性.F値引行
-                If IsNothing(eljEl元金額0) Then Me.プラ金額直接指定0 = 0 Else Me.プラ金額直接指定0 = eljEl元金額0
-                If IsNothing(eljEl元金額1) Then Me.プラ金額直接指定1 = 0 Else Me.プラ金額直接指定1 = eljEl元金額1
+                If IsNothing(元金額0) Then Me.プラ金額直接指定0 = 0 Else Me.プラ金額直接指定0 = 元金額0
+                If IsNothing(元金額1) Then Me.プラ金額直接指定1 = 0 Else Me.プラ金額直接指定1 = 元金額1
                 Return True
             Case 行属性.G親行
                 ' Switching between parent and price-breakdown keeps all text and values and sets
