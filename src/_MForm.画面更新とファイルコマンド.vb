@@ -628,7 +628,7 @@ Partial Public Class _MForm
         End If
 
 
-        If プラ親父.変更された(開こうとしていたノードID) Then
+        If プラ親父.指定ノードidありました(開こうとしていたノードID) Then
             開こうとしていたノードID = プラ親父.終了時ノードID
         Else
             開こうとしていたノードID = 0
@@ -653,11 +653,11 @@ Partial Public Class _MForm
         Dim backPath As String = パス_フォルダ_マイドキュ内バックアップ()
         System.IO.Directory.CreateDirectory(backPath)
 
-        Dim takoFullPath As String
-        takoFullPath = パス_ファイル_タイムリーバックアップファイル(コピー元ファイルフルパス, プラ親父, "起動時バックアップ")
+        Dim コピー先ファイルフルパス As String
+        コピー先ファイルフルパス = パス_ファイル_タイムリーバックアップファイル(コピー元ファイルフルパス, プラ親父, "起動時バックアップ")
 
         ' A plain copy: Mono's UIOption overload of My.Computer.FileSystem.CopyFile copies a folder.
-        System.IO.File.Copy(コピー元ファイルフルパス, takoFullPath, True)
+        System.IO.File.Copy(コピー元ファイルフルパス, コピー先ファイルフルパス, True)
 
         Return True
 

@@ -315,13 +315,6 @@ Public Class 親父クラス
         End Get
     End Property
     ''' <summary>
-    ''' True when the estimate holds a node with this ID.
-    ''' </summary>
-    Public Function 変更された(ByVal 引ノードID As Integer) As Boolean
-        Return Not IsNothing(指定ノード(引ノードID))
-    End Function
-
-    ''' <summary>
     ''' Linear search that returns Nothing when the ID is absent. The list builders below use the
     ''' result directly, so their IDs must exist.
     ''' </summary>
