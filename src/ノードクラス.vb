@@ -495,20 +495,20 @@ Public Class ノードクラス
             Case 宣言.行属性.B空白行
                 Select Case 引列
                     Case 16, 21 '金額0 _金額1
-                        仮行要素.属性セット(5, 引親父, Me)
+                        仮行要素.属性セット(宣言.行属性.F値引行, 引親父, Me)
                     Case 10, 11, 12, 17, 22 '記号、名称、仕様、備考0、備考1
-                        仮行要素.属性セット(3, 引親父, Me)
+                        仮行要素.属性セット(宣言.行属性.D文字行, 引親父, Me)
                     Case Else
-                        仮行要素.属性セット(4, 引親父, Me)
+                        仮行要素.属性セット(宣言.行属性.E通常行, 引親父, Me)
                 End Select
             Case 宣言.行属性.D文字行
                 Select Case 引列
                     Case 16, 21 '金額0 _金額1
-                        仮行要素.属性セット(5, 引親父, Me)
+                        仮行要素.属性セット(宣言.行属性.F値引行, 引親父, Me)
                     ' Text rows change only for amount, quantity or price columns; other columns
                     ' leave them as text rows.
                     Case 13, 14, 15, 18, 19, 20 '数量0、単価0、数量1、単価1
-                        仮行要素.属性セット(4, 引親父, Me)
+                        仮行要素.属性セット(宣言.行属性.E通常行, 引親父, Me)
                 End Select
         End Select
 

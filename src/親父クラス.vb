@@ -218,21 +218,21 @@ Public Class 親父クラス
             Dim 数量列1idx As Integer = Me._数量列1
 
             Select Case 引列種別
-                Case 1
+                Case 宣言.列種別.記号
                     Return 10
-                Case 2
+                Case 宣言.列種別.名称
                     Return 11
-                Case 3 : Return 12
-                Case 4 : Return 単位列0idx
-                Case 5 : Return 数量列0idx
-                Case 6 : Return 15
-                Case 7 : Return 16
-                Case 8 : Return 17
-                Case 9 : Return 単位列1idx
-                Case 10 : Return 数量列1idx
-                Case 11 : Return 20
-                Case 12 : Return 21
-                Case 13 : Return 22
+                Case 宣言.列種別.仕様 : Return 12
+                Case 宣言.列種別.単位0 : Return 単位列0idx
+                Case 宣言.列種別.数量0 : Return 数量列0idx
+                Case 宣言.列種別.単価0 : Return 15
+                Case 宣言.列種別.金額0 : Return 16
+                Case 宣言.列種別.備考0 : Return 17
+                Case 宣言.列種別.単位1 : Return 単位列1idx
+                Case 宣言.列種別.数量1 : Return 数量列1idx
+                Case 宣言.列種別.単価1 : Return 20
+                Case 宣言.列種別.金額1 : Return 21
+                Case 宣言.列種別.備考1 : Return 22
             End Select
             Return 10
         End Get
