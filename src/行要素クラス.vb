@@ -391,16 +391,16 @@
 
                 Case 行属性.H代価行
 
-                    If IsNothing(子明細ID) Then ダミー数 = CType(0, Decimal)
-                    If 子明細ID = 0 Then ダミー数 = CType(0, Decimal)
+                    If IsNothing(子明細ID) Then ダミー数 = 0
+                    If 子明細ID = 0 Then ダミー数 = 0
                     If 子明細ID = -2 Then
-                        ダミー数 = CType(0, Decimal)
+                        ダミー数 = 0
                     Else
                         Dim 親ノード的 As ノードクラス = 引親父.指定ノード(子明細ID)
                         If Not IsNothing(親ノード的) Then
                             ダミー数 = 親ノード的(引0から3, 引親父)
                         Else
-                            ダミー数 = CType(0, Decimal)
+                            ダミー数 = 0
                         End If
                     End If
 
@@ -644,10 +644,7 @@
         If ダミー数 > 100000000000000 Then
             ダミー数 = 1111111111111111
         End If
-        Dim ax = 引親父.整数丸め(ダミー数)
-        Dim ret As Long = CType(ax, Long)
-
-        Return ret
+        Return 引親父.整数丸め(ダミー数)
 
     End Function
 
@@ -784,14 +781,14 @@
 
                     Case 行属性.E通常行
 
-                        Dim 仮属性 As String = Me.プラ単位0
+                        Dim 仮単位 As String = Me.プラ単位0
                         Dim 仮数量 As String = Me.プラ数量0
                         Dim 仮単価 As String = Me.プラ単価0
 
-                        Me.プラ単位0 = CType(Me.プラ単位1, String)
-                        Me.プラ数量0 = CType(CType(Me.プラ数量1, String), Decimal)
-                        Me.プラ単価0 = CType(CType(Me.プラ単価1, String), Decimal)
-                        Me.プラ単位1 = 仮属性
+                        Me.プラ単位0 = Me.プラ単位1
+                        Me.プラ数量0 = Me.プラ数量1
+                        Me.プラ単価0 = Me.プラ単価1
+                        Me.プラ単位1 = 仮単位
                         Me.プラ数量1 = CType(仮数量, Decimal)
                         Me.プラ単価1 = CType(仮単価, Decimal)
                         Exit Select
@@ -803,12 +800,12 @@
                         プラ金額直接指定1 = CType(仮金額0, Decimal)
 
                     Case 行属性.H代価行
-                        Dim 仮属性 As String = Me.プラ単位0
+                        Dim 仮単位 As String = Me.プラ単位0
                         Dim 仮数量 As String = Me.プラ数量0
-                        Me.プラ単位0 = CType(Me.プラ単位1, String)
-                        Me.プラ数量0 = CType(CType(Me.プラ数量1, String), Decimal)
-                        Me.プラ単位1 = CType(仮属性, String)
-                        Me.プラ数量1 = CType(CType(仮数量, String), Decimal)
+                        Me.プラ単位0 = Me.プラ単位1
+                        Me.プラ数量0 = Me.プラ数量1
+                        Me.プラ単位1 = 仮単位
+                        Me.プラ数量1 = CType(仮数量, Decimal)
 
                 End Select
         End Select
@@ -865,10 +862,10 @@
 
                 Select Case 仮列
                     Case 見積単位列
-                        プラ単位0 = CType(新文字, String)
+                        プラ単位0 = 新文字
                         If 仮ポ連動入力 = 連動入力.見積から予算 Then プラ単位1 = プラ単位0
                     Case 予算単位列
-                        プラ単位1 = CType(新文字, String)
+                        プラ単位1 = 新文字
                         If 仮ポ連動入力 = 連動入力.予算から見積 Then プラ単位0 = プラ単位1
                 End Select
 
