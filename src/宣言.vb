@@ -17,14 +17,14 @@ Public Class 宣言
         数字用
         無
     End Enum
-    ''' <summary>
-    ''' 指定フォントファミリー falls back to the Gothic family for 無 and for any value outside the enum, so it
-    ''' never returns an empty name.
-    ''' </summary>
     Public Shared 文字フォントファミリー_数字 As String = "Arial Narrow"
     Public Shared 文字フォントファミリー_ゴシック As String = "MS-PGothic"
     Public Shared 文字フォントファミリー_太ゴシック As String = "HGPSoeiKakugothicUB"
     Public Shared 文字フォントファミリー_明朝 As String = "MS-PMincho"
+    ''' <summary>
+    ''' 指定フォントファミリー falls back to the Gothic family for 無 and for any value outside the enum, so it
+    ''' never returns an empty name.
+    ''' </summary>
     Public Shared Function 指定フォントファミリー(ByVal フォント定義番号 As 宣言.フォント定義番号) As String
 
         Dim ファミリー名 As String = 宣言.文字フォントファミリー_ゴシック
@@ -710,14 +710,14 @@ ByRef 引親父 As 親父クラス) As String
         記号名称仕様 = 1
     End Enum
 
-    ''' <summary>
-    ''' Two blocks of five columns share one order: unit, quantity, price, amount, remark. Block 1
-    ''' is block 0 plus 5, so 数量1 = 数量0 + 5 = 10.
-    ''' </summary>
     Public Enum 表1
         表_MM行属性列 = 1
         表_MMふせん列 = 1
     End Enum
+    ''' <summary>
+    ''' Two blocks of five columns share one order: unit, quantity, price, amount, remark. Block 1
+    ''' is block 0 plus 5, so 数量1 = 数量0 + 5 = 10.
+    ''' </summary>
     Public Enum 列種別
         ふせん = 0
         記号 = 1
@@ -944,8 +944,6 @@ ByRef 引親父 As 親父クラス) As String
     ''' </summary>
     Public Shared Function ファイルコマンド実行_バックアップ_自動親父保存(ByRef 引親父 As 親父クラス, _
       ByVal サブタイトル As String) As Boolean
-
-        Dim 正常 As Boolean = True
 
         Dim フォルダパス As String = 宣言.パス_フォルダ_マイドキュ内バックアップ()
 
