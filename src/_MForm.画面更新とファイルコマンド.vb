@@ -89,13 +89,7 @@ Partial Public Class _MForm
         Me.ボタン開く5履歴2.DropDownItems.Clear()
         Me.ボタン開く5履歴3.DropDownItems.Clear()
 
-        Dim 個数制限 As Integer
-
-        個数制限 = 20
-
-        Dim カウント As Integer = 0
         For Each 最近使ったファイル As String In プラ親父.ポプリ設定.最近使ったファイルリスト
-            カウント = カウント + 1
             画面更新実行_カスタムボタン追加(最近使ったファイル, Me.ボタン開く5履歴)
             画面更新実行_カスタムボタン追加(最近使ったファイル, Me.ボタン開く5履歴2)
             画面更新実行_カスタムボタン追加(最近使ったファイル, Me.ボタン開く5履歴3)

@@ -80,9 +80,9 @@ Public Class ノードクラス
         Me.初期化ノンシリアライズ()
 
         If 引親父.アプリ設定.レイアウト再配置_タイトル前余白 = 1 Then
-            Dim b行要素 As 行要素クラス = Me.新しい行要素追加_最後尾_ID付与_リストadd(宣言.行属性.B空白行)
+            Me.新しい行要素追加_最後尾_ID付与_リストadd(宣言.行属性.B空白行)
         End If
-        Dim c行要素 As 行要素クラス = Me.新しい行要素追加_最後尾_ID付与_リストadd(宣言.行属性.Cタイトル行)
+        Me.新しい行要素追加_最後尾_ID付与_リストadd(宣言.行属性.Cタイトル行)
 
     End Sub
     Public Sub 掛け率処理_イベント無し(ByVal 引親父 As 親父クラス)
@@ -1072,7 +1072,7 @@ Public Class ノードクラス
     Public Sub 空白頁追加(ByRef 引親父 As 親父クラス)
         Dim 頁行数 As Integer = 引親父.アプリ設定.帳票設定_頁行数
         For index = 1 To 頁行数
-            Dim 仮行要素 As 行要素クラス = Me.新しい行要素追加_最後尾_ID付与_リストadd(宣言.行属性.B空白行)
+            Me.新しい行要素追加_最後尾_ID付与_リストadd(宣言.行属性.B空白行)
         Next
     End Sub
 
@@ -1932,8 +1932,6 @@ Public Class ノードクラス
             Return
         End If
 
-        Dim 行要素の数 As Integer = Me.行要素リスト.Count - 1
-
         ' Bounds are fixed at loop start; going backward keeps the remaining indexes valid after
         ' RemoveAt.
         For index = Me.行要素リスト.Count - 1 To (Me.行要素リスト.Count - 1) - (減数 - 1) Step -1
@@ -1953,8 +1951,6 @@ Public Class ノードクラス
         If Me.行要素リスト.Count = 0 Then
             Return
         End If
-
-        Dim 行要素の数 As Integer = Me.行要素リスト.Count - 1
 
         For index = Me.行要素リスト.Count - 1 To 0 Step -1
             Dim 仮行要素 = Me.行要素リスト(index)

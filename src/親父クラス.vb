@@ -377,7 +377,6 @@ Public Class 親父クラス
 
     Public ReadOnly Property あれば改め計_フル計算ではない_総合計(ByVal 明細番号0から3 As Integer) As Long
         Get
-            Dim 指定比較項目 As ノードクラス = Me.指定ノード(0)
             Return 指定ノード(0)._ノード合計_フル計算ではない(明細番号0から3, Me)    'トップから見て
         End Get
     End Property
