@@ -89,13 +89,7 @@ Partial Public Class _MForm
         Me.ボタン開く5履歴2.DropDownItems.Clear()
         Me.ボタン開く5履歴3.DropDownItems.Clear()
 
-        Dim 個数制限 As Integer
-
-        個数制限 = 20
-
-        Dim カウント As Integer = 0
         For Each 最近使ったファイル As String In プラ親父.ポプリ設定.最近使ったファイルリスト
-            カウント = カウント + 1
             画面更新実行_カスタムボタン追加(最近使ったファイル, Me.ボタン開く5履歴)
             画面更新実行_カスタムボタン追加(最近使ったファイル, Me.ボタン開く5履歴2)
             画面更新実行_カスタムボタン追加(最近使ったファイル, Me.ボタン開く5履歴3)
@@ -628,7 +622,7 @@ Partial Public Class _MForm
         End If
 
 
-        If プラ親父.変更された(開こうとしていたノードID) Then
+        If プラ親父.指定ノードidありました(開こうとしていたノードID) Then
             開こうとしていたノードID = プラ親父.終了時ノードID
         Else
             開こうとしていたノードID = 0
@@ -653,11 +647,11 @@ Partial Public Class _MForm
         Dim backPath As String = パス_フォルダ_マイドキュ内バックアップ()
         System.IO.Directory.CreateDirectory(backPath)
 
-        Dim takoFullPath As String
-        takoFullPath = パス_ファイル_タイムリーバックアップファイル(コピー元ファイルフルパス, プラ親父, "起動時バックアップ")
+        Dim コピー先ファイルフルパス As String
+        コピー先ファイルフルパス = パス_ファイル_タイムリーバックアップファイル(コピー元ファイルフルパス, プラ親父, "起動時バックアップ")
 
         ' A plain copy: Mono's UIOption overload of My.Computer.FileSystem.CopyFile copies a folder.
-        System.IO.File.Copy(コピー元ファイルフルパス, takoFullPath, True)
+        System.IO.File.Copy(コピー元ファイルフルパス, コピー先ファイルフルパス, True)
 
         Return True
 
