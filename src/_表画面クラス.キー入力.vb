@@ -10,15 +10,15 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         Dim targetセル As DataGridViewCell
 
         '小計と計の行は特別
-        Dim t定数行id列 As Integer
+        Dim 予算列 As Integer
         ' Column 15 takes its amount from column 20 and every other column takes it from column 21
         ' of the same row. The painted text comes from that cell, not from the cell being painted.
         If 列index = 15 Then
-            t定数行id列 = 20
+            予算列 = 20
         Else
-            t定数行id列 = 21
+            予算列 = 21
         End If
-        targetセル = Me(t定数行id列, 行index)
+        targetセル = Me(予算列, 行index)
 
         Dim p計Y As Decimal
         Dim p計X As Decimal
@@ -622,7 +622,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         If SelectedRows.Count = 0 Then Exit Function
 
         '作業対象セル行位置
-        Dim 目的の列 As Integer = 選択中行リスト(0)
+        Dim 目的の行 As Integer = 選択中行リスト(0)
         Dim c As Boolean
 
         For Each dgvr As DataGridViewRow In SelectedRows
@@ -647,7 +647,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
             参親父.編集されました = True
             安藤ログ追加("行の属性変更" & 文字列取得_行属性(引行属性))
             Me.ClearSelection()
-            Me.CurrentCell = Me(10, 目的の列)
+            Me.CurrentCell = Me(10, 目的の行)
 
             Me.セル選択_選択行リスト再選択(選択中行リスト)
 

@@ -244,8 +244,8 @@ Partial Public Class _表画面クラス
         Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
         Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
 
-        ' Column 4 selects the tag brush.
-        Dim 行属性値 As Integer = CInt(Me.Item(4, 行).Value)
+        ' Column 4 holds the sticky-note number, which selects the brush.
+        Dim ふせん値 As Integer = CInt(Me.Item(4, 行).Value)
 
         ' The colour band sits in the upper half, a quarter of the width in from the left, half
         ' the width wide, and inset by 1/8 of the height. Example: a 40×32 cell gives f 4, and the
@@ -255,7 +255,7 @@ Partial Public Class _表画面クラス
         Dim 色帯幅 As Decimal = CDec(e.CellBounds.Width / 2)
         Dim 色帯高さ As Decimal = CDec(e.CellBounds.Height / 2 - CDbl(f * 2))
         Dim 塗潰しブラシ As System.Drawing.SolidBrush
-        塗潰しブラシ = 宣言.ふせん色ブラシ(行属性値)
+        塗潰しブラシ = 宣言.ふせん色ブラシ(ふせん値)
 
 
         Dim g As Graphics = e.Graphics
@@ -288,7 +288,7 @@ Partial Public Class _表画面クラス
                 End If
             End If
         Else
-            If 行属性値 > 0 Then
+            If ふせん値 > 0 Then
                 If 行属性文字 <> "■" Then
                     Dim 黒u1_t As New Pen(Color.Black, 1)
                     g.DrawRectangle(黒u1_t, CSng(色帯左), CSng(セル上 + f), CSng(色帯幅), CSng(色帯高さ))

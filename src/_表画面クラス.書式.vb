@@ -452,8 +452,7 @@ Partial Public Class _表画面クラス
                 For 行 As Integer = 0 To RowCount - 1
                     If Rows(行).Selected = True Then
                         Dim 行くん As 行要素クラス = 指定行要素_行指定(行)
-                        Dim 親代価子ARU行く As 宣言.行属性 = 行くん.パブ行属性
-                        Select Case 親代価子ARU行く
+                        Select Case 行くん.パブ行属性
                             Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                                 If 行くん.子明細ID > 0 Then
                                     Return 行くん.子明細ID

@@ -752,7 +752,7 @@ Partial Public Class _表画面クラス
         Next
     End Sub
 
-    Private Sub SurroundingSub()
+    Private Sub 先頭ボタンセル文字セット()
         Dim row As DataGridViewRow = Me.Rows(0)
         Dim cell As DataGridViewCell = row.Cells(0)
         If TypeOf (cell) Is DataGridViewButtonCell Then
@@ -898,7 +898,6 @@ Partial Public Class _表画面クラス
             ' The guide lines sit 2.5 × 11 = 27.5, 2.5 × 21 = 52.5 and 2.5 × 31 = 77.5 pixels from
             ' the cell's left edge.
             Dim Myidx1 As Decimal = 25 * 0.1
-            Dim world1 As Decimal = 25
 
             Dim word1 As Decimal = 11
             Dim word2 As Decimal = 10

@@ -67,8 +67,8 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         'ここからさぶロックン
         Me.ClearSelection()
         For 行縦idx As Integer = 0 To 参現在ノード.最大行idx
-            Dim εε As 行要素クラス = 指定行要素_行指定(行縦idx)
-            If εε.行ID = 行ID Then
+            Dim 行要素 As 行要素クラス = 指定行要素_行指定(行縦idx)
+            If 行要素.行ID = 行ID Then
                 ' Scrolls so the found row sits about half a page below the top, e.g. page rows 40
                 ' and row 25 make row 5 the first row shown.
                 Dim n As Integer = 行縦idx - Fix(参親父.アプリ設定.帳票設定_頁行数 / 2)

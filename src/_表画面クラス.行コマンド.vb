@@ -550,11 +550,11 @@ Partial Public Class _表画面クラス
         ' Cell input type B (共有メモリ.新セルモード) types in the grid's own cell; type A opens the popup editor.
         If 共有メモリ.新セルモード Then Exit Sub
 
-        Dim c某列_ As Integer = 参親父._数量列0
-        Dim c某列2_ As Integer = 参親父._数量列1
+        Dim 数量列0 As Integer = 参親父._数量列0
+        Dim 数量列1 As Integer = 参親父._数量列1
 
         Select Case r列idx
-            Case 11, 12, c某列_, 15, 16, c某列2_, 20, 21, 17, _
+            Case 11, 12, 数量列0, 15, 16, 数量列1, 20, 21, 17, _
                   22
                 Dim p四隅1 As Point = Me.PointToScreen(New Point(0, 0))    'クリック位置をディスプレイ座標に変換
                 Dim r四隅2 As Rectangle = Me.GetCellDisplayRectangle(r列idx, r行idx, False)  'セルの大きさを取得
@@ -591,7 +591,7 @@ Partial Public Class _表画面クラス
                         Dim s適正 As New Size(r四隅2.Width, r四隅2.Height)
                         ボ = New セルボックスクラス(d行要素._備考(1), p四隅3, s適正, False, fsize)
 
-                    Case c某列_, 15, 16, c某列2_, 20, 21
+                    Case 数量列0, 15, 16, 数量列1, 20, 21
                         If d行要素.判定_文字列計算式です(r列idx, 参親父) Then  '計算式の時
                             e.Cancel = True
                             Dim s適正 As New Size(r四隅2.Width, r四隅2.Height)
@@ -600,7 +600,7 @@ Partial Public Class _表画面クラス
                             ボ = New セルボックスクラス(str初期, p四隅3, s適正, False, fsize)
                         Else
                             Select Case r列idx
-                                Case c某列_, c某列2_                                '数量欄カラーチェンジ
+                                Case 数量列0, 数量列1                                '数量欄カラーチェンジ
                                     Me.CurrentCell.Style.ForeColor = Color.Black
                                     Me.CurrentCell.Style.Alignment = DataGridViewContentAlignment.BottomRight
                             End Select
@@ -713,11 +713,11 @@ Partial Public Class _表画面クラス
         Debug.Print("_表画面クラス_CellEndEdit　数量の場合は色を元に戻す")
         If CurrentCell Is Nothing Then Exit Sub
 
-        Dim c某列_ As Integer = 参親父._数量列0
-        Dim c某列2_ As Integer = 参親父._数量列1
+        Dim 数量列0 As Integer = 参親父._数量列0
+        Dim 数量列1 As Integer = 参親父._数量列1
 
         Select Case CurrentCell.ColumnIndex
-            Case c某列_, c某列2_                                '数量欄カラーチェンジ
+            Case 数量列0, 数量列1                                '数量欄カラーチェンジ
                 CurrentCell.Style.ForeColor = Color.White
                 CurrentCell.Style.Alignment = DataGridViewContentAlignment.TopRight
 
