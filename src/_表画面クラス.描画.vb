@@ -578,7 +578,7 @@ Partial Public Class _表画面クラス
                 Select Case 列
                     Case 0
                         オーナードロー行ヘッダー(sender, e)
-                    Case 1
+                    Case 宣言.表1.表_MM行属性列
                         オーナードロー行属性列(sender, e)
                     ' A value of "1" in column 7 makes columns 11 and 12 show column 11's text as
                     ' one wide field.

@@ -785,12 +785,12 @@ Partial Public Class _表画面クラス
     ''' its top row to its bottom row when 判定_マウスアップで行選択希望状態です agrees.
     ''' </summary>
     Private Sub _表画面クラス_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Me.CellMouseUp
-        If e.ColumnIndex = 0 Or e.ColumnIndex = 1 Then
+        If e.ColumnIndex = 0 Or e.ColumnIndex = 宣言.表1.表_MM行属性列 Then
             '***************    記号・名称列なら複数選択でよい
             If Me.SelectedCells.Count > 1 Then
                 '****************    複数選択列対象列外の可能性判定
                 For Each wCell As DataGridViewCell In Me.SelectedCells
-                    If wCell.ColumnIndex = 0 Or wCell.ColumnIndex = 1 Then
+                    If wCell.ColumnIndex = 0 Or wCell.ColumnIndex = 宣言.表1.表_MM行属性列 Then
                         '*********    ok
                     Else
                         '******************    列外なのでバラバラ選択の可能性あり
@@ -859,7 +859,7 @@ Partial Public Class _表画面クラス
         ' Exit Function here returns the Boolean default, False.
         If 判定_数値は範囲内です(最小行, 最大行, マウス行, True) = False Then Exit Function
         For i行 As Integer = 最小行 To 最大行
-            If Me.Item(1, i行).Selected = False Then Return False
+            If Me.Item(宣言.表1.表_MM行属性列, i行).Selected = False Then Return False
         Next
         Return True
     End Function

@@ -309,7 +309,7 @@ Partial Public Class _表画面クラス
                 Dim 列数量1 As Integer = 参親父._数量列1
 
                 Select Case e.ColumnIndex
-                    Case 0, 1
+                    Case 0, 宣言.表1.表_MM行属性列
                         If Me.Rows(e.RowIndex).Selected Then
                         Else
                             Dim _check_セレクセル含む As Boolean = False
@@ -366,7 +366,7 @@ Partial Public Class _表画面クラス
                 Case 0
                     セル選択_選択中のセルを行選択する()
 
-                Case 1  '行属性クリック時
+                Case 宣言.表1.表_MM行属性列  '行属性クリック時
                     セル選択_選択中のセルを行選択する()
                     Dim x座標 As Integer, y座標 As Integer
                     With Windows.Forms.Cursor.Position
