@@ -13,17 +13,17 @@ Partial Public Class _表画面クラス
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
 
         Dim 描画矩形上下 As RectangleF
         Dim 描画矩形下上 As RectangleF
 
-        Dim i As Single = CSng(Me.Columns(11).Width)
-        Dim j As Single = CSng(Me.Columns(12).Width)
+        Dim i As Single = Me.Columns(11).Width
+        Dim j As Single = Me.Columns(12).Width
 
         ' The cell is split into an upper and a lower half, one text line per half.
         Dim 高さ As Single = e.CellBounds.Height / 2
@@ -31,10 +31,10 @@ Partial Public Class _表画面クラス
         Select Case 列
             Case 11
                 描画矩形上下 = New Rectangle(CInt(セル左), CInt(セル上), CInt(i + j), CInt(高さ))
-                描画矩形下上 = New Rectangle(CInt(セル左), CInt(Convert.ToSingle(セル上) + 高さ), CInt(i + j), CInt(高さ))
+                描画矩形下上 = New Rectangle(CInt(セル左), CInt(セル上 + 高さ), CInt(i + j), CInt(高さ))
             Case 12
-                描画矩形上下 = New Rectangle(CInt(Convert.ToSingle(セル左) - i), CInt(セル上), CInt(i + j), CInt(高さ))
-                描画矩形下上 = New Rectangle(CInt(Convert.ToSingle(セル左) - i), CInt(Convert.ToSingle(セル上) + 高さ), CInt(i + j), CInt(高さ))
+                描画矩形上下 = New Rectangle(CInt(セル左 - i), CInt(セル上), CInt(i + j), CInt(高さ))
+                描画矩形下上 = New Rectangle(CInt(セル左 - i), CInt(セル上 + 高さ), CInt(i + j), CInt(高さ))
 
         End Select
 
@@ -88,16 +88,16 @@ Partial Public Class _表画面クラス
         Dim 行 As Integer = e.RowIndex
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル幅 As Decimal = CDec(e.CellBounds.Width)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル幅 As Decimal = e.CellBounds.Width
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         Dim 高さ As Single = e.CellBounds.Height / 2
 
         Dim 描画矩形上 As RectangleF = New Rectangle(CInt(セル左), CInt(セル上), CInt(セル幅), CInt(高さ))
-        Dim 描画矩形下 As RectangleF = New Rectangle(CInt(セル左), CInt(Convert.ToSingle(セル上) + 高さ), CInt(セル幅), CInt(高さ))
+        Dim 描画矩形下 As RectangleF = New Rectangle(CInt(セル左), CInt(セル上 + 高さ), CInt(セル幅), CInt(高さ))
 
 
         Dim vb文字色 As Color = Color.Black
@@ -160,20 +160,20 @@ Partial Public Class _表画面クラス
         Dim 行 As Integer = e.RowIndex
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         ' Tag = 1 draws a grey line at 5/6 of the height across the middle 4/6 of the width.
         ' Example: a 60×30 cell at (0,0) gets a line at y 25 from x 10 to x 50.
         If Not IsNothing(セル.Tag) Then
             If セル.Tag = 1 Then
                 Dim 行終線上 As Single = e.CellBounds.Height * 5 / 6
-                Dim 行終線左 As Decimal = CDec(CDbl(セル左) + e.CellBounds.Width / 6)
+                Dim 行終線左 As Decimal = CDec(セル左 + e.CellBounds.Width / 6)
                 Dim 行終線長 As Decimal = e.CellBounds.Width * 4 / 6
                 Dim 若葉u2_t As New Pen(Color.Gray, 2)
-                e.Graphics.DrawLine(若葉u2_t, CSng(行終線左), Convert.ToSingle(セル上) + 行終線上, CSng(行終線左 + 行終線長), Convert.ToSingle(セル上) + 行終線上)
+                e.Graphics.DrawLine(若葉u2_t, 行終線左, セル上 + 行終線上, 行終線左 + 行終線長, セル上 + 行終線上)
                 若葉u2_t.Dispose()
 
             End If
@@ -184,12 +184,12 @@ Partial Public Class _表画面クラス
         Dim 区分属性 As Integer = CInt(Me.Item(6, 行).Value)
 
         Select Case 区分属性
-            Case CInt("1"), CInt("2"), CInt("3")
+            Case 1, 2, 3
                 ' The vertical stroke runs at 9/10 of the width. The horizontal stub runs from
                 ' 7/10 to 9/10 at half height.
-                Dim 上線中点y As Decimal = CDec(CDbl(セル上) + e.CellBounds.Height / 2)
-                Dim 上線左x As Decimal = CDec(CDbl(セル左) + e.CellBounds.Width * 7 / 10)
-                Dim 上線終点x As Decimal = CDec(CDbl(セル左) + e.CellBounds.Width * 9 / 10)
+                Dim 上線中点y As Decimal = CDec(セル上 + e.CellBounds.Height / 2)
+                Dim 上線左x As Decimal = CDec(セル左 + e.CellBounds.Width * 7 / 10)
+                Dim 上線終点x As Decimal = CDec(セル左 + e.CellBounds.Width * 9 / 10)
 
 
                 Dim Pen_t As New Pen(Color.Green, 2)
@@ -197,14 +197,14 @@ Partial Public Class _表画面クラス
                     ' 1 opens a group: the stroke goes from the middle down, plus the stub. 2
                     ' continues the group from top to bottom. 3 closes it: the stroke goes from
                     ' the top to the middle, plus the stub.
-                    Case CInt("1")
-                        e.Graphics.DrawLine(Pen_t, CSng(上線終点x), Convert.ToSingle(上線中点y), CSng(上線終点x), Convert.ToSingle(セル下))
-                        e.Graphics.DrawLine(Pen_t, CSng(上線左x), Convert.ToSingle(上線中点y), CSng(上線終点x), Convert.ToSingle(上線中点y))
-                    Case CInt("2")
-                        e.Graphics.DrawLine(Pen_t, CSng(上線終点x), Convert.ToSingle(セル上), CSng(上線終点x), Convert.ToSingle(セル下))
-                    Case CInt("3")
-                        e.Graphics.DrawLine(Pen_t, CSng(上線終点x), Convert.ToSingle(セル上), CSng(上線終点x), Convert.ToSingle(上線中点y))
-                        e.Graphics.DrawLine(Pen_t, CSng(上線左x), Convert.ToSingle(上線中点y), CSng(上線終点x), Convert.ToSingle(上線中点y))
+                    Case 1
+                        e.Graphics.DrawLine(Pen_t, 上線終点x, 上線中点y, 上線終点x, セル下)
+                        e.Graphics.DrawLine(Pen_t, 上線左x, 上線中点y, 上線終点x, 上線中点y)
+                    Case 2
+                        e.Graphics.DrawLine(Pen_t, 上線終点x, セル上, 上線終点x, セル下)
+                    Case 3
+                        e.Graphics.DrawLine(Pen_t, 上線終点x, セル上, 上線終点x, 上線中点y)
+                        e.Graphics.DrawLine(Pen_t, 上線左x, 上線中点y, 上線終点x, 上線中点y)
 
                 End Select
                 Pen_t.Dispose()
@@ -221,16 +221,16 @@ Partial Public Class _表画面クラス
         Dim 行 As Integer = e.RowIndex
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         Dim セル_改頁 As DataGridViewCell = Me(5, 行)
         If IsNothing(セル_改頁.Value) Then
         ElseIf セル_改頁.Value = "1" Then
             Dim 太字 As New Pen(Color.Blue, 3)
-            e.Graphics.DrawLine(太字, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル右), Convert.ToSingle(セル上))
+            e.Graphics.DrawLine(太字, セル左, セル上, セル右, セル上)
             太字.Dispose()
         End If
     End Sub
@@ -239,10 +239,10 @@ Partial Public Class _表画面クラス
         Dim 行 As Integer = e.RowIndex
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         ' Column 4 holds the sticky-note number, which selects the brush.
         Dim ふせん値 As Integer = CInt(Me.Item(4, 行).Value)
@@ -251,21 +251,21 @@ Partial Public Class _表画面クラス
         ' the width wide, and inset by 1/8 of the height. Example: a 40×32 cell gives f 4, and the
         ' band is 20 wide and 8 high at (10,4).
         Dim f As Decimal = CDec(e.CellBounds.Height / 8)
-        Dim 色帯左 As Decimal = CDec(CDbl(セル左) + e.CellBounds.Width / 4)
+        Dim 色帯左 As Decimal = CDec(セル左 + e.CellBounds.Width / 4)
         Dim 色帯幅 As Decimal = CDec(e.CellBounds.Width / 2)
-        Dim 色帯高さ As Decimal = CDec(e.CellBounds.Height / 2 - CDbl(f * 2))
+        Dim 色帯高さ As Decimal = CDec(e.CellBounds.Height / 2 - f * 2)
         Dim 塗潰しブラシ As System.Drawing.SolidBrush
         塗潰しブラシ = 宣言.ふせん色ブラシ(ふせん値)
 
 
         Dim g As Graphics = e.Graphics
-        g.FillRectangle(塗潰しブラシ, CSng(色帯左), CSng(セル上 + f), CSng(色帯幅), CSng(色帯高さ))
+        g.FillRectangle(塗潰しブラシ, 色帯左, セル上 + f, 色帯幅, 色帯高さ)
         塗潰しブラシ.Dispose()
 
 
         Dim 行属性文字 As String = 参現在ノード.行属性文字(行, 参親父)
 
-        Dim 連番幅 As Decimal = CDec(e.CellBounds.Width)
+        Dim 連番幅 As Decimal = e.CellBounds.Width
         ' The attribute text is centred in the lower half of the cell.
         Dim 数量矩形全体上 As New Rectangle(CInt(セル左), CInt(セル上 + e.CellBounds.Height / 2), CInt(連番幅), CInt(e.CellBounds.Height / 2))
 
@@ -283,7 +283,7 @@ Partial Public Class _表画面クラス
                 文字色 = Color.Gray
                 If 行属性文字 <> "■" Then
                     Dim 若葉u2_t As New Pen(Color.Gray, 2)
-                    g.DrawRectangle(若葉u2_t, CSng(色帯左), CSng(セル上 + f), CSng(色帯幅), CSng(色帯高さ))
+                    g.DrawRectangle(若葉u2_t, 色帯左, セル上 + f, 色帯幅, 色帯高さ)
                     若葉u2_t.Dispose()
                 End If
             End If
@@ -291,7 +291,7 @@ Partial Public Class _表画面クラス
             If ふせん値 > 0 Then
                 If 行属性文字 <> "■" Then
                     Dim 黒u1_t As New Pen(Color.Black, 1)
-                    g.DrawRectangle(黒u1_t, CSng(色帯左), CSng(セル上 + f), CSng(色帯幅), CSng(色帯高さ))
+                    g.DrawRectangle(黒u1_t, 色帯左, セル上 + f, 色帯幅, 色帯高さ)
                     黒u1_t.Dispose()
                 End If
             End If
@@ -311,23 +311,23 @@ Partial Public Class _表画面クラス
         Dim 行 As Integer = e.RowIndex
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         Dim 幅前半 As Decimal = 基準幅 * 比率1
 
         ' The divider between the whole and decimal parts is drawn before the empty-value exit, so
         ' empty cells show it too.
-        e.Graphics.DrawLine(点線, Convert.ToSingle(セル左 + 幅前半), Convert.ToSingle(セル上), Convert.ToSingle(セル左 + 幅前半), Convert.ToSingle(セル下))
+        e.Graphics.DrawLine(点線, セル左 + 幅前半, セル上, セル左 + 幅前半, セル下)
 
         If IsNothing(セル.Value) Then Exit Sub
         If セル.Value = "" Then Exit Sub
 
         Dim 数量 As Decimal = CDec(セル.Value)
-        Dim 幅 As Decimal = CDec(e.CellBounds.Width)
-        Dim 高さ As Decimal = CDec(e.CellBounds.Height)
+        Dim 幅 As Decimal = e.CellBounds.Width
+        Dim 高さ As Decimal = e.CellBounds.Height
 
         ' Fix truncates toward zero, so -1.25 shows "-1" and "25". A negative amount under one
         ' keeps its sign on the whole part: -0.5 shows "-0" and "5".
@@ -340,8 +340,8 @@ Partial Public Class _表画面クラス
 
         ' The whole part ends 1px short of the divider. The decimal part starts 1.5px left of it.
         ' Both stop 4px above the bottom edge.
-        Dim 数量矩形前半上 As Rectangle = New Rectangle(CInt(セル左), CInt(セル上), CInt(Convert.ToSingle(幅前半) - kk), CInt(Convert.ToSingle(高さ) - kk3))
-        Dim 数量矩形後半上 As Rectangle = New Rectangle(CInt(Convert.ToSingle(セル左 + 幅前半) - kk2), CInt(セル上), CInt(幅 - 幅前半), CInt(Convert.ToSingle(高さ) - kk3))
+        Dim 数量矩形前半上 As Rectangle = New Rectangle(CInt(セル左), CInt(セル上), CInt(幅前半 - kk), CInt(高さ - kk3))
+        Dim 数量矩形後半上 As Rectangle = New Rectangle(CInt(セル左 + 幅前半 - kk2), CInt(セル上), CInt(幅 - 幅前半), CInt(高さ - kk3))
 
         ' The fraction is formatted to three places and trailing zeros are trimmed. Example:
         ' 1234.5 gives "1,234" and "0.5" before the head is cut.
@@ -384,10 +384,10 @@ Partial Public Class _表画面クラス
         Dim 行 As Integer = e.RowIndex
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         Select Case 列
             Case 15, 20
@@ -397,16 +397,16 @@ Partial Public Class _表画面クラス
                 Dim 幅2 As Decimal = 基準幅 * 比率2
                 Dim 幅2_3 As Decimal = 基準幅 * (比率2 + 比率3)
 
-                e.Graphics.DrawLine(点線, Convert.ToSingle(セル左 + 幅2), Convert.ToSingle(セル上), Convert.ToSingle(セル左 + 幅2), Convert.ToSingle(セル下))
-                e.Graphics.DrawLine(点線, Convert.ToSingle(セル左 + 幅2_3), Convert.ToSingle(セル上), Convert.ToSingle(セル左 + 幅2_3), Convert.ToSingle(セル下))
+                e.Graphics.DrawLine(点線, セル左 + 幅2, セル上, セル左 + 幅2, セル下)
+                e.Graphics.DrawLine(点線, セル左 + 幅2_3, セル上, セル左 + 幅2_3, セル下)
             Case 16, 21
                 Dim 幅2 As Decimal = 基準幅 * 比率2
                 Dim 幅2_3 As Decimal = 基準幅 * (比率2 + 比率3)
                 Dim 幅2_3_3 As Decimal = 基準幅 * (比率2 + 比率3 + 比率3)
 
-                e.Graphics.DrawLine(点線, Convert.ToSingle(セル左 + 幅2), Convert.ToSingle(セル上), Convert.ToSingle(セル左 + 幅2), Convert.ToSingle(セル下))
-                e.Graphics.DrawLine(点線, Convert.ToSingle(セル左 + 幅2_3), Convert.ToSingle(セル上), Convert.ToSingle(セル左 + 幅2_3), Convert.ToSingle(セル下))
-                e.Graphics.DrawLine(点線, Convert.ToSingle(セル左 + 幅2_3_3), Convert.ToSingle(セル上), Convert.ToSingle(セル左 + 幅2_3_3), Convert.ToSingle(セル下))
+                e.Graphics.DrawLine(点線, セル左 + 幅2, セル上, セル左 + 幅2, セル下)
+                e.Graphics.DrawLine(点線, セル左 + 幅2_3, セル上, セル左 + 幅2_3, セル下)
+                e.Graphics.DrawLine(点線, セル左 + 幅2_3_3, セル上, セル左 + 幅2_3_3, セル下)
 
 
         End Select
@@ -423,10 +423,10 @@ Partial Public Class _表画面クラス
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         Dim 幅前半 As Decimal = 基準幅 * 比率1
 
@@ -439,7 +439,7 @@ Partial Public Class _表画面クラス
         数量 = CDec(予算セル数量.Value)
 
 
-        Dim 幅 As Decimal = CDec(e.CellBounds.Width)
+        Dim 幅 As Decimal = e.CellBounds.Width
         Dim 高さ As Decimal = CDec(e.CellBounds.Height / 2)
 
         Dim 整数文字列 As String = Fix(数量).ToString("#,0")
@@ -450,8 +450,8 @@ Partial Public Class _表画面クラス
         Dim kk2 As Single = 0.75
         Dim kk3 As Single = 2
 
-        Dim 数量矩形前半上 As Rectangle = New Rectangle(CInt(セル左), CInt(セル上), CInt(Convert.ToSingle(幅前半) - kk), CInt(Convert.ToSingle(高さ) - kk3))
-        Dim 数量矩形後半上 As Rectangle = New Rectangle(CInt(Convert.ToSingle(セル左 + 幅前半) - kk2), CInt(セル上), CInt(幅 - 幅前半), CInt(Convert.ToSingle(高さ) - kk3))
+        Dim 数量矩形前半上 As Rectangle = New Rectangle(CInt(セル左), CInt(セル上), CInt(幅前半 - kk), CInt(高さ - kk3))
+        Dim 数量矩形後半上 As Rectangle = New Rectangle(CInt(セル左 + 幅前半 - kk2), CInt(セル上), CInt(幅 - 幅前半), CInt(高さ - kk3))
 
         Dim 小数文字列 As String = Math.Abs(数量 - Fix(数量)).ToString("0.000")
         Dim 小数の後 As String = 小数文字列.TrimEnd("0"c)
@@ -479,10 +479,10 @@ Partial Public Class _表画面クラス
         Dim 行 As Integer = e.RowIndex
         Dim セル As DataGridViewCell = Me(e.ColumnIndex, e.RowIndex)
 
-        Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-        Dim セル左 As Decimal = CDec(e.CellBounds.X)
-        Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-        Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+        Dim セル上 As Decimal = e.CellBounds.Y
+        Dim セル左 As Decimal = e.CellBounds.X
+        Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+        Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
         Dim 単位列0 As Integer = 参親父._単位列0
         Dim 数量列0 As Integer = 参親父._数量列0
@@ -498,22 +498,22 @@ Partial Public Class _表画面クラス
                 Select Case 列
                     Case 数量列0
                         幅2つに分ける線 = New Pen(Color.DarkGray, 2)
-                        e.Graphics.DrawLine(幅2つに分ける線, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        e.Graphics.DrawLine(幅2つに分ける線, セル左, セル上, セル左, セル下)
                         幅2つに分ける線.Dispose()
                     Case 数量列1
                         Dim 幅2つに分ける線2 As Pen = New Pen(Color.PaleGreen, 4)
-                        e.Graphics.DrawLine(幅2つに分ける線2, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        e.Graphics.DrawLine(幅2つに分ける線2, セル左, セル上, セル左, セル下)
                         幅2つに分ける線2.Dispose()
                 End Select
             Case 0
                 Select Case 列
                     Case 単位列0
                         Dim 幅2つに分ける線 As Pen = New Pen(Color.DarkGray, 4)
-                        e.Graphics.DrawLine(幅2つに分ける線, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        e.Graphics.DrawLine(幅2つに分ける線, セル左, セル上, セル左, セル下)
                         幅2つに分ける線.Dispose()
                     Case 単位列1
                         Dim 幅2つに分ける線2 As Pen = New Pen(Color.PaleGreen, 4)
-                        e.Graphics.DrawLine(幅2つに分ける線2, Convert.ToSingle(セル左), Convert.ToSingle(セル上), Convert.ToSingle(セル左), Convert.ToSingle(セル下))
+                        e.Graphics.DrawLine(幅2つに分ける線2, セル左, セル上, セル左, セル下)
                         幅2つに分ける線2.Dispose()
                 End Select
         End Select
@@ -564,10 +564,10 @@ Partial Public Class _表画面クラス
                 e.Paint(e.ClipBounds, 塗り指定)
 
 
-                Dim セル上 As Decimal = CDec(e.CellBounds.Y)
-                Dim セル左 As Decimal = CDec(e.CellBounds.X)
-                Dim セル右 As Decimal = セル左 + CDec(e.CellBounds.Width)
-                Dim セル下 As Decimal = セル上 + CDec(e.CellBounds.Height)
+                Dim セル上 As Decimal = e.CellBounds.Y
+                Dim セル左 As Decimal = e.CellBounds.X
+                Dim セル右 As Decimal = セル左 + e.CellBounds.Width
+                Dim セル下 As Decimal = セル上 + e.CellBounds.Height
 
                 オーナードロー改頁(sender, e)
 
