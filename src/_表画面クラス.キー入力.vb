@@ -371,7 +371,6 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         'この行の判定＝列移動と文字検索などで使用するときにいつでも利用できるようにする。
 
         Dim 行属性 As 行属性 = 行属性_CurrentCell
-        Dim 行要素 As 行要素クラス = Me.行要素_CurrentCell
 
 
         If 行属性 = 宣言.行属性.Aヌル行 Then
@@ -889,8 +888,6 @@ Partial Public Class _表画面クラス : Inherits DataGridView
             i = R.Index
         Next
 
-        Dim iCurrentRowIndex行 As Integer = i
-
         Dim r行 As 行要素クラス
 
         r行 = 指定行要素_行指定(i)
@@ -936,7 +933,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
                 参親父.編集されました = True
                 参親父.安藤初期化()
                 Me.ClearSelection()
-                Me.CurrentCell = Me(10, iCurrentRowIndex行)
+                Me.CurrentCell = Me(10, i)
                 セル選択_選択行リスト再選択(選択中行リスト)
             Else
                 Beep()

@@ -832,7 +832,7 @@ Partial Public Class _表画面クラス
         ret = C内部処理用大部屋ファイル.ファイル保存_クリップボード行リスト(C行コピーのクリップわーくフルパス, コピー行_リスト2)
 
 #If DEBUG Then
-        MsgBox(CStr(コピー行_リスト.Count) & "行分の行をコピーしました")
+        MsgBox(コピー行_リスト.Count & "行分の行をコピーしました")
 #End If
     End Sub
 
@@ -907,7 +907,7 @@ Partial Public Class _表画面クラス
 
         Call セル選択_選択行リスト再選択(行index_set)
 
-        MsgBox(CStr(行copy_set.Count) & "行分の行を切り取りしました")
+        MsgBox(行copy_set.Count & "行分の行を切り取りしました")
 
     End Sub
 

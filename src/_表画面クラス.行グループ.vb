@@ -23,7 +23,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         ' When this setting is on, Enter moves like Tab. Enter can arrive here or through
         ' ProcessDataGridViewKey below, so both overrides redirect it.
         If 参親父.ポプリ設定.動作設定_右移動します = True Then
-            If CType(keyData And Keys.KeyCode, Keys) = Keys.Enter Then
+            If (keyData And Keys.KeyCode) = Keys.Enter Then
                 Return ProcessTabKey(keyData)
             End If
         End If

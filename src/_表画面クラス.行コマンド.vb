@@ -474,7 +474,6 @@ Partial Public Class _表画面クラス
         Dim r行idx As Integer = list行idx(0)
 
         For Each d行 As DataGridViewRow In SelectedRows
-            Dim d行要素 As 行要素クラス = 指定行要素_行指定(d行.Index)
             参現在ノード.指定行要素_行指定(d行.Index).ふせん1から8 = 引idx
         Next
         画面更新_表テキスト(True)

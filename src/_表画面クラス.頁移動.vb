@@ -221,17 +221,13 @@ Partial Public Class _表画面クラス
             Exit Sub
         End If
 
-        Dim 判定列 As Integer
-        判定列 = e.ColumnIndex
-        Select Case 判定列
+        Select Case e.ColumnIndex
             Case 宣言.表1.表_MM行属性列, 宣言.表1.表_MMふせん列
 
             Case Else
                 Exit Sub
         End Select
 
-        Dim 行 As Integer
-        行 = e.RowIndex
         Dim 考セル As DataGridViewCell
         考セル = Me.Item(e.ColumnIndex, e.RowIndex)
 
@@ -261,9 +257,7 @@ Partial Public Class _表画面クラス
             Exit Sub
         End If
 
-        Dim 判定列 As Integer
-        判定列 = e.ColumnIndex
-        Select Case 判定列
+        Select Case e.ColumnIndex
             Case 宣言.表1.表_MM行属性列, 宣言.表1.表_MMふせん列
 
             Case Else
@@ -301,17 +295,13 @@ Partial Public Class _表画面クラス
             Exit Sub
         End If
 
-        Dim 判定列 As Integer
-        判定列 = e.ColumnIndex
-        Select Case 判定列
+        Select Case e.ColumnIndex
             Case 宣言.表1.表_MM行属性列, 宣言.表1.表_MMふせん列
 
             Case Else
                 Exit Sub
         End Select
 
-        Dim 行 As Integer
-        行 = e.RowIndex
         Dim 考セル As DataGridViewCell
         考セル = Me.Item(e.ColumnIndex, e.RowIndex)
 
