@@ -14,10 +14,6 @@ Partial Public Class _表画面クラス
     Public Event ボタンイベント_CTRL_Pボタン As ボタンイベント_CTRL_PボタンEventHandler
     Public Event ボタンイベント_CTRL_Fボタン As ボタンイベント_CTRL_FボタンEventHandler
     Public Event ボタンイベント_CTRL_Gボタン As ボタンイベント_CTRL_GボタンEventHandler
-    ''' <summary>
-    ''' Declaration order carries no meaning, so listing F6 before F5 changes neither subscription
-    ''' nor raising.
-    ''' </summary>
     Public Event ボタンイベント_F6ボタン As ボタンイベント_F6ボタンEventHandler
     Public Event ボタンイベント_F5ボタン As ボタンイベント_F5ボタンEventHandler
     Public Event ボタンイベント_F7ボタン As ボタンイベント_F7ボタンEventHandler

@@ -39,7 +39,7 @@ Partial Public Class _表画面クラス
             Dim 数量列0 As Integer = 参親父._数量列0
             Dim 単位列1 As Integer = 参親父._単位列1
             ' The unit columns are derived from the quantity columns. For example, 数量列0 = 13 gives
-            ' 単位列2 = 19, and 数量列1 = 17 gives 単位列3 = 21.
+            ' 単位列2 = 19, and 数量列1 = 18 gives 単位列3 = 22.
             Dim 単位列2 As Integer = 数量列0 + 6
             Dim 数量列1 As Integer = 参親父._数量列1
             Dim 単位列3 As Integer = 数量列1 + 4

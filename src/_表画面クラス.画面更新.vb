@@ -67,7 +67,7 @@ Partial Public Class _表画面クラス
     End Function
 
     ''' <summary>
-    ''' Needs exactly one selected row whose line element exists, is a P明細行 or Y予算行, and has a 子明細ID
+    ''' Needs exactly one selected row whose line element exists, is a G親行 or H代価行, and has a 子明細ID
     ''' above zero. A 子明細ID of zero or less gives False.
     ''' </summary>
     Public Function 判定_行選択状態_単行選択_親代価選択子明細有のみ() As Boolean
@@ -113,7 +113,7 @@ Partial Public Class _表画面クラス
     End Function
 
     ''' <summary>
-    ''' Same single-row test as above but without the 子明細ID check, so P明細行 and Y予算行 rows pass with
+    ''' Same single-row test as above but without the 子明細ID check, so G親行 and H代価行 rows pass with
     ''' or without child details.
     ''' </summary>
     Public Function 判定_行選択状態_単行選択_親代価選択子明細無含む() As Boolean
