@@ -895,16 +895,11 @@ Partial Public Class _表画面クラス
             Dim p As New Pen(Color.WhiteSmoke, 1)
             p.DashStyle = Drawing2D.DashStyle.Dash
 
-            ' The guide lines sit 2.5 × 11 = 27.5, 2.5 × 21 = 52.5 and 2.5 × 31 = 77.5 pixels from
-            ' the cell's left edge.
-            Dim Myidx1 As Decimal = 25 * 0.1
-
-            Dim word1 As Decimal = 11
-            Dim word2 As Decimal = 10
-
-            Dim w5 As Decimal = (Myidx1 * (word1))
-            Dim w4 As Decimal = (Myidx1 * (word1 + word2))
-            Dim w3 As Decimal = Myidx1 * (word1 + word2 + word2)
+            ' The guide lines sit where the amount cells draw their digit-group lines: 2.5 × 11 = 27.5,
+            ' 2.5 × 21 = 52.5 and 2.5 × 31 = 77.5 pixels from the cell's left edge.
+            Dim w5 As Decimal = 基準幅 * 比率2
+            Dim w4 As Decimal = 基準幅 * (比率2 + 比率3)
+            Dim w3 As Decimal = 基準幅 * (比率2 + 比率3 + 比率3)
 
             e.Graphics.DrawLine(p, x1 + w5, y2, x1 + w5, y3)
             e.Graphics.DrawLine(p, x1 + w4, y2, x1 + w4, y3)
