@@ -67,7 +67,7 @@ Partial Public Class _表画面クラス
     End Function
 
     ''' <summary>
-    ''' Needs exactly one selected row whose line element exists, is a P明細行 or Y予算行, and has a 子明細ID
+    ''' Needs exactly one selected row whose line element exists, is a G親行 or H代価行, and has a 子明細ID
     ''' above zero. A 子明細ID of zero or less gives False.
     ''' </summary>
     Public Function 判定_行選択状態_単行選択_親代価選択子明細有のみ() As Boolean
@@ -113,7 +113,7 @@ Partial Public Class _表画面クラス
     End Function
 
     ''' <summary>
-    ''' Same single-row test as above but without the 子明細ID check, so P明細行 and Y予算行 rows pass with
+    ''' Same single-row test as above but without the 子明細ID check, so G親行 and H代価行 rows pass with
     ''' or without child details.
     ''' </summary>
     Public Function 判定_行選択状態_単行選択_親代価選択子明細無含む() As Boolean
@@ -752,7 +752,7 @@ Partial Public Class _表画面クラス
         Next
     End Sub
 
-    Private Sub SurroundingSub()
+    Private Sub 先頭ボタンセル文字セット()
         Dim row As DataGridViewRow = Me.Rows(0)
         Dim cell As DataGridViewCell = row.Cells(0)
         If TypeOf (cell) Is DataGridViewButtonCell Then
@@ -785,12 +785,12 @@ Partial Public Class _表画面クラス
     ''' its top row to its bottom row when 判定_マウスアップで行選択希望状態です agrees.
     ''' </summary>
     Private Sub _表画面クラス_CellMouseUp(sender As Object, e As DataGridViewCellMouseEventArgs) Handles Me.CellMouseUp
-        If e.ColumnIndex = 0 Or e.ColumnIndex = 1 Then
+        If e.ColumnIndex = 0 Or e.ColumnIndex = 宣言.表1.表_MM行属性列 Then
             '***************    記号・名称列なら複数選択でよい
             If Me.SelectedCells.Count > 1 Then
                 '****************    複数選択列対象列外の可能性判定
                 For Each wCell As DataGridViewCell In Me.SelectedCells
-                    If wCell.ColumnIndex = 0 Or wCell.ColumnIndex = 1 Then
+                    If wCell.ColumnIndex = 0 Or wCell.ColumnIndex = 宣言.表1.表_MM行属性列 Then
                         '*********    ok
                     Else
                         '******************    列外なのでバラバラ選択の可能性あり
@@ -859,7 +859,7 @@ Partial Public Class _表画面クラス
         ' Exit Function here returns the Boolean default, False.
         If 判定_数値は範囲内です(最小行, 最大行, マウス行, True) = False Then Exit Function
         For i行 As Integer = 最小行 To 最大行
-            If Me.Item(1, i行).Selected = False Then Return False
+            If Me.Item(宣言.表1.表_MM行属性列, i行).Selected = False Then Return False
         Next
         Return True
     End Function
@@ -895,17 +895,11 @@ Partial Public Class _表画面クラス
             Dim p As New Pen(Color.WhiteSmoke, 1)
             p.DashStyle = Drawing2D.DashStyle.Dash
 
-            ' The guide lines sit 2.5 × 11 = 27.5, 2.5 × 21 = 52.5 and 2.5 × 31 = 77.5 pixels from
-            ' the cell's left edge.
-            Dim Myidx1 As Decimal = 25 * 0.1
-            Dim world1 As Decimal = 25
-
-            Dim word1 As Decimal = 11
-            Dim word2 As Decimal = 10
-
-            Dim w5 As Decimal = (Myidx1 * (word1))
-            Dim w4 As Decimal = (Myidx1 * (word1 + word2))
-            Dim w3 As Decimal = Myidx1 * (word1 + word2 + word2)
+            ' The guide lines sit where the amount cells draw their digit-group lines: 2.5 × 11 = 27.5,
+            ' 2.5 × 21 = 52.5 and 2.5 × 31 = 77.5 pixels from the cell's left edge.
+            Dim w5 As Decimal = 基準幅 * 比率2
+            Dim w4 As Decimal = 基準幅 * (比率2 + 比率3)
+            Dim w3 As Decimal = 基準幅 * (比率2 + 比率3 + 比率3)
 
             e.Graphics.DrawLine(p, x1 + w5, y2, x1 + w5, y3)
             e.Graphics.DrawLine(p, x1 + w4, y2, x1 + w4, y3)

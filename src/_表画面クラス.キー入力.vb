@@ -10,15 +10,15 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         Dim targetセル As DataGridViewCell
 
         '小計と計の行は特別
-        Dim t定数行id列 As Integer
+        Dim 予算列 As Integer
         ' Column 15 takes its amount from column 20 and every other column takes it from column 21
         ' of the same row. The painted text comes from that cell, not from the cell being painted.
         If 列index = 15 Then
-            t定数行id列 = 20
+            予算列 = 20
         Else
-            t定数行id列 = 21
+            予算列 = 21
         End If
-        targetセル = Me(t定数行id列, 行index)
+        targetセル = Me(予算列, 行index)
 
         Dim p計Y As Decimal
         Dim p計X As Decimal
@@ -371,7 +371,6 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         'この行の判定＝列移動と文字検索などで使用するときにいつでも利用できるようにする。
 
         Dim 行属性 As 行属性 = 行属性_CurrentCell
-        Dim 行要素 As 行要素クラス = Me.行要素_CurrentCell
 
 
         If 行属性 = 宣言.行属性.Aヌル行 Then
@@ -622,7 +621,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
         If SelectedRows.Count = 0 Then Exit Function
 
         '作業対象セル行位置
-        Dim 目的の列 As Integer = 選択中行リスト(0)
+        Dim 目的の行 As Integer = 選択中行リスト(0)
         Dim c As Boolean
 
         For Each dgvr As DataGridViewRow In SelectedRows
@@ -647,7 +646,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
             参親父.編集されました = True
             安藤ログ追加("行の属性変更" & 文字列取得_行属性(引行属性))
             Me.ClearSelection()
-            Me.CurrentCell = Me(10, 目的の列)
+            Me.CurrentCell = Me(10, 目的の行)
 
             Me.セル選択_選択行リスト再選択(選択中行リスト)
 
@@ -889,8 +888,6 @@ Partial Public Class _表画面クラス : Inherits DataGridView
             i = R.Index
         Next
 
-        Dim iCurrentRowIndex行 As Integer = i
-
         Dim r行 As 行要素クラス
 
         r行 = 指定行要素_行指定(i)
@@ -936,7 +933,7 @@ Partial Public Class _表画面クラス : Inherits DataGridView
                 参親父.編集されました = True
                 参親父.安藤初期化()
                 Me.ClearSelection()
-                Me.CurrentCell = Me(10, iCurrentRowIndex行)
+                Me.CurrentCell = Me(10, i)
                 セル選択_選択行リスト再選択(選択中行リスト)
             Else
                 Beep()

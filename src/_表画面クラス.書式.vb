@@ -39,7 +39,7 @@ Partial Public Class _表画面クラス
             Dim 数量列0 As Integer = 参親父._数量列0
             Dim 単位列1 As Integer = 参親父._単位列1
             ' The unit columns are derived from the quantity columns. For example, 数量列0 = 13 gives
-            ' 単位列2 = 19, and 数量列1 = 17 gives 単位列3 = 21.
+            ' 単位列2 = 19, and 数量列1 = 18 gives 単位列3 = 22.
             Dim 単位列2 As Integer = 数量列0 + 6
             Dim 数量列1 As Integer = 参親父._数量列1
             Dim 単位列3 As Integer = 数量列1 + 4
@@ -452,8 +452,7 @@ Partial Public Class _表画面クラス
                 For 行 As Integer = 0 To RowCount - 1
                     If Rows(行).Selected = True Then
                         Dim 行くん As 行要素クラス = 指定行要素_行指定(行)
-                        Dim 親代価子ARU行く As 宣言.行属性 = 行くん.パブ行属性
-                        Select Case 親代価子ARU行く
+                        Select Case 行くん.パブ行属性
                             Case 宣言.行属性.G親行, 宣言.行属性.H代価行
                                 If 行くん.子明細ID > 0 Then
                                     Return 行くん.子明細ID
